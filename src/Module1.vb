@@ -23,14 +23,6 @@ Partial Module Module1
 	Public Declare Function StretchBlt Lib "gdi32" (ByVal hDc As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal nSrcWidth As Integer, ByVal nSrcHeight As Integer, ByVal dwRop As Integer) As Integer
 
 
-	Structure OSVERSIONINFO
-		<VBFixedArray(127)> Dim szCSDVersion() As Byte
-		Dim dwOSVersionInfoSize As Integer
-		Dim dwMajorVersion As Integer
-		Dim dwMinorVersion As Integer
-		Dim dwBuildNumber As Integer
-		Dim dwPlatformId As Integer
-	End Structure
 
 	Public Declare Function GetVersionExA Lib "kernel32" (ByRef verinfo As OSVERSIONINFO) As Integer
 	Public Declare Function GetVersionExW Lib "kernel32" (ByRef verinfo As OSVERSIONINFO) As Integer
@@ -71,6 +63,8 @@ Partial Module Module1
     Public Declare Function BringWindowToTop Lib "User32.dll" (ByVal hWnd As Integer) As Integer
 
     Public Declare Function ShowWindow Lib "USER32" (ByVal hWnd As Integer, ByVal nCmdShow As Integer) As Integer
+    Public Const SW_SHOWMINIMIZED As Integer = 2
+    Public Const SW_SHOWMAXIMIZED As Integer = 3
 	Public Const HWND_TOPMOST As Short = -1
 
 	Public Declare Function SetWindowPos Lib "USER32" (ByVal hWnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
@@ -105,9 +99,6 @@ Partial Module Module1
     Public pFlgUserLib As Short
 
     'FOR EXCEL
-    <System.Runtime.InteropServices.DllImport("gdi32.dll")> Public Function BitBlt(ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer,
-                                  ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
-    End Function
 
     Public pFilDirA As String
     Public pFilDirU As String = ""

@@ -174,10 +174,10 @@ Module Module2
         DSN = "Microsoft Access Driver (*.mdb)"
         ' Each attribute is key=value ending in a NUL character. Request 1 adds a data source, and
         ' window handle 0 suppresses any dialog.
-        attr = "DSN=WinPDF2" & Chr$(0) & _
-                  "Uid=" & Chr$(0) & _
-                  "pwd=" & Chr$(0) & _
-                  "DBQ=" & pFilDirA & Sfile & Chr$(0)
+        attr = "DSN=WinPDF2" & Chr(0) & _
+                  "Uid=" & Chr(0) & _
+                  "pwd=" & Chr(0) & _
+                  "DBQ=" & pFilDirA & Sfile & Chr(0)
         Dim SQLConfigDataSource_exit2 As Integer = 0
         Dim SQLConfigDataSource_exit1 As Integer = SQLConfigDataSource(0, 1,
                                                                         DSN, attr)
@@ -188,10 +188,10 @@ Module Module2
         Else
             '
             DSN = "Microsoft Access Driver (*.mdb)"
-            attr = "DSN=UserPDF2" & Chr$(0) & _
-                      "Uid=" & Chr$(0) & _
-                      "pwd=" & Chr$(0) & _
-                      "DBQ=" & pFilDirN & "UserPDF2.mdb" & Chr$(0)
+            attr = "DSN=UserPDF2" & Chr(0) & _
+                      "Uid=" & Chr(0) & _
+                      "pwd=" & Chr(0) & _
+                      "DBQ=" & pFilDirN & "UserPDF2.mdb" & Chr(0)
             SQLConfigDataSource_exit2 = SQLConfigDataSource(0, 1,
                                                             DSN, attr)
             If SQLConfigDataSource_exit2 = -1 Then

@@ -275,7 +275,7 @@ Friend Class frmDiffractgram
 				ReDim Preserve gGraphPDF(gGraphCnt)
 				ReDim Preserve gGraphPer(gGraphCnt)
 				' The card number is split 2-3-4, e.g. "123456789" gives "12-345-6789".
-				gGraphPDF(gGraphCnt) = Left(myTxtPnm(gGraphCnt - 1).Text, 2) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 3, 3) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 6, 4) & "   Wavelength:" & wIndexE
+				gGraphPDF(gGraphCnt) = Microsoft.VisualBasic.Left(myTxtPnm(gGraphCnt - 1).Text, 2) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 3, 3) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 6, 4) & "   Wavelength:" & wIndexE
 				gGraphPer(gGraphCnt) = Val(Trim(myTxtPer(gGraphCnt - 1).Text)) / 100
 			End If
 		Next 

@@ -402,6 +402,10 @@ Partial Friend Class frmDocument
 
     End Sub
 
+    ' Builds the card shown in the window: written under the issue "Card window".
+    Private Sub CardMakeMainNew()
+    End Sub
+
     Private Sub frmDocument_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Dim KeyCode As Short = eventArgs.KeyCode

@@ -549,6 +549,10 @@ Err_Handle:
         Cursor.Current = Cursors.Default
     End Sub
 
+    Private Sub txtCName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        sub_DataGridViewFilter_CName()
+    End Sub
+
     Private Sub sub_DataGridViewFilter_CName()
         Dim mystr As String = ""
         Dim S As String = ""

@@ -4,6 +4,10 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class frmOptions
 	Inherits System.Windows.Forms.Form
 	
+    Private Sub txtCFormula_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        sub_DataGridViewFilter_CFormula()
+    End Sub
+
     ''' <summary>
     ''' Narrows the dgvCFormula suggestion list to rows whose myVAL column sorts at or after the
     ''' typed text. The test is a string comparison, so typing "Fe" also keeps "Ga" and "Zn". Any
