@@ -14,11 +14,8 @@ Imports System.Drawing.Text
 Imports System.IO
 
 Module Module3
-    Public pClsMain1 As New UserControlMain1
-    Public pClsDocu1 As New UserControlDocu1
     Public pTopDocu As Byte = 0
     Public pcPosDocu As Short = 120
-    Public pElementHostMain1 As System.Windows.Forms.Integration.ElementHost
 
     Public pDate As String = ""       'System Date
     Public pTime As String = ""

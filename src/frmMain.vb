@@ -221,6 +221,122 @@ Friend Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' Builds the main ribbon in its ElementHost; frmMain_Load calls it after the databases open.
+    ''' </summary>
+    Private Sub sub_MakeRibbon()
+        Dim iColor As System.Windows.Media.Brush
+
+        ' The host is rebuilt on each load, and any earlier one is disposed first.
+        If pElementHostMain1 IsNot Nothing Then
+            Call pElementHostMain1.Dispose()
+        End If
+        pElementHostMain1 = New Windows.Forms.Integration.ElementHost
+        pElementHostMain1.SetBounds(-4, 20, MyBase.Width, CInt(pClsMain1.Height))   '--- ElementHost top
+        pElementHostMain1.Child = pClsMain1
+
+        ' There are six slots, 0 to 5. p_RecentFilCnt is the highest filled index: with 2, slots 0
+        ' to 2 get text and 3 to 5 are blanked. Mid(…, 13) drops the first 12 characters.
+        For i = 0 To 5
+            If i > p_RecentFilCnt Then
+                pClsMain1.mnuRecentFil.Items(i).Header = ""
+            Else
+                pClsMain1.mnuRecentFil.Items(i).Header = Mid(p_RecentFile(i), 13)
+            End If
+        Next i
+        pClsMain1.mnuOptXSearch.IsEnabled = pXSearchFlg
+        TStrip1.Visible = True
+        stStrip.Visible = True
+        pClsMain1.mnuOptToolbar.IsChecked = TStrip1.Visible
+        pClsMain1.mnuOptStatusbar.IsChecked = stStrip.Visible
+
+        AddHandler pClsMain1.mnuEditGOM.Click, AddressOf mnuEditGOM_Click
+        AddHandler pClsMain1.mnuSearchDlg.Click, AddressOf mnuSearchDlg_Click
+        AddHandler pClsMain1.mnuD2Conv.Click, AddressOf mnuD2Conv_Click
+        AddHandler pClsMain1.mnuOptToolbar.Click, AddressOf mnuOptToolbar_Click
+        AddHandler pClsMain1.mnuOptStatusbar.Click, AddressOf mnuOptStatusBar_Click
+        AddHandler pClsMain1.mnuOptFormat.Click, AddressOf mnuOptFormat_Click
+        AddHandler pClsMain1.mnuOptXSearch.Click, AddressOf mnuOptXSearch_Click
+        AddHandler pClsMain1.mnuHelpStatistics.Click, AddressOf mnuHelpStatistics_Click
+        AddHandler pClsMain1.mnuHelpManual.Click, AddressOf mnuHelpManual_Click
+        AddHandler pClsMain1.mnuHelpAbout.Click, AddressOf mnuHelpAbout_Click
+        AddHandler pClsMain1.mnuExit.Click, AddressOf mnuFileExit_Click
+
+        Me.Controls.Add(pElementHostMain1)
+
+        '---BackGrounds
+        iColor = pClsMain1.RibbonMain1.Background
+        ' Every state brush equals the normal background, so hover, focus, press and check show no
+        ' change.
+        pClsMain1.RibbonMain1.MouseOverBackground = iColor
+        pClsMain1.RibbonMain1.MouseOverBorderBrush = iColor
+        pClsMain1.RibbonMain1.FocusedBackground = iColor
+        pClsMain1.RibbonMain1.FocusedBorderBrush = iColor
+        pClsMain1.RibbonMain1.PressedBackground = iColor
+        pClsMain1.RibbonMain1.PressedBorderBrush = iColor
+        pClsMain1.RibbonMain1.CheckedBackground = iColor
+        pClsMain1.RibbonMain1.CheckedBorderBrush = iColor
+        pClsMain1.RibbonMain1.ContextMenu.Visibility = System.Windows.Visibility.Collapsed
+        pClsMain1.btn1.Background = iColor
+        pClsMain1.btn1.BorderBrush = iColor
+        pClsMain1.btn1.MouseOverBackground = iColor
+        pClsMain1.btn1.MouseOverBorderBrush = iColor
+        pClsMain1.btn1.FocusedBackground = iColor
+        pClsMain1.btn1.FocusedBorderBrush = iColor
+        pClsMain1.btn1.PressedBackground = iColor
+        pClsMain1.btn1.PressedBorderBrush = iColor
+        pClsMain1.btn1.ContextMenu.Visibility = System.Windows.Visibility.Collapsed
+        pClsMain1.btn1.ToolTip = "Recent Cards"
+        pClsMain1.mnuEditGOM.Background = iColor
+        pClsMain1.mnuEditGOM.BorderBrush = iColor
+        pClsMain1.mnuEditGOM.MouseOverBackground = iColor
+        pClsMain1.mnuEditGOM.MouseOverBorderBrush = iColor
+        pClsMain1.mnuEditGOM.FocusedBackground = iColor
+        pClsMain1.mnuEditGOM.FocusedBorderBrush = iColor
+        pClsMain1.mnuEditGOM.PressedBackground = iColor
+        pClsMain1.mnuEditGOM.PressedBorderBrush = iColor
+        pClsMain1.mnuSearchDlg.Background = iColor
+        pClsMain1.mnuSearchDlg.BorderBrush = iColor
+        pClsMain1.mnuSearchDlg.MouseOverBackground = iColor
+        pClsMain1.mnuSearchDlg.MouseOverBorderBrush = iColor
+        pClsMain1.mnuSearchDlg.FocusedBackground = iColor
+        pClsMain1.mnuSearchDlg.FocusedBorderBrush = iColor
+        pClsMain1.mnuSearchDlg.PressedBackground = iColor
+        pClsMain1.mnuSearchDlg.PressedBorderBrush = iColor
+        pClsMain1.mnuD2Conv.Background = iColor
+        pClsMain1.mnuD2Conv.BorderBrush = iColor
+        pClsMain1.mnuD2Conv.MouseOverBackground = iColor
+        pClsMain1.mnuD2Conv.MouseOverBorderBrush = iColor
+        pClsMain1.mnuD2Conv.FocusedBackground = iColor
+        pClsMain1.mnuD2Conv.FocusedBorderBrush = iColor
+        pClsMain1.mnuD2Conv.PressedBackground = iColor
+        pClsMain1.mnuD2Conv.PressedBorderBrush = iColor
+        pClsMain1.btn5.Background = iColor
+        pClsMain1.btn5.BorderBrush = iColor
+        pClsMain1.btn5.MouseOverBackground = iColor
+        pClsMain1.btn5.MouseOverBorderBrush = iColor
+        pClsMain1.btn5.FocusedBackground = iColor
+        pClsMain1.btn5.FocusedBorderBrush = iColor
+        pClsMain1.btn5.PressedBackground = iColor
+        pClsMain1.btn5.PressedBorderBrush = iColor
+        pClsMain1.btn6.Background = iColor
+        pClsMain1.btn6.BorderBrush = iColor
+        pClsMain1.btn6.MouseOverBackground = iColor
+        pClsMain1.btn6.MouseOverBorderBrush = iColor
+        pClsMain1.btn6.FocusedBackground = iColor
+        pClsMain1.btn6.FocusedBorderBrush = iColor
+        pClsMain1.btn6.PressedBackground = iColor
+        pClsMain1.btn6.PressedBorderBrush = iColor
+        pClsMain1.mnuExit.Background = iColor
+        pClsMain1.mnuExit.BorderBrush = iColor
+        pClsMain1.mnuExit.MouseOverBackground = iColor
+        pClsMain1.mnuExit.MouseOverBorderBrush = iColor
+        pClsMain1.mnuExit.FocusedBackground = iColor
+        pClsMain1.mnuExit.FocusedBorderBrush = iColor
+        pClsMain1.mnuExit.PressedBackground = iColor
+        pClsMain1.mnuExit.PressedBorderBrush = iColor
+    End Sub
+
     Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim myCmd As OdbcCommand = New OdbcCommand
         myCmd.Connection = aCn
@@ -250,7 +366,6 @@ Friend Class frmMain
         Dim uNam As String
         Dim pNam As String
         Dim fldU As OleDb.OleDbDataReader
-        Dim iColor As System.Windows.Media.Brush
 
         Call Main()
         lRtnU = 0 : lRtnP = 0
@@ -405,114 +520,7 @@ Main_LoadP_Continue:
         tls4.Enabled = True
         tls5.Enabled = True
 
-        ' The host is rebuilt on each load, and any earlier one is disposed first.
-        If pElementHostMain1 IsNot Nothing Then
-            Call pElementHostMain1.Dispose()
-        End If
-        pElementHostMain1 = New Windows.Forms.Integration.ElementHost
-        pElementHostMain1.SetBounds(-4, 20, MyBase.Width, CInt(pClsMain1.Height))   '--- ElementHost top
-        pElementHostMain1.Child = pClsMain1
-
-        ' There are six slots, 0 to 5. p_RecentFilCnt is the highest filled index: with 2, slots 0
-        ' to 2 get text and 3 to 5 are blanked. Mid(…, 13) drops the first 12 characters.
-        For i = 0 To 5
-            If i > p_RecentFilCnt Then
-                pClsMain1.mnuRecentFil.Items(i).Header = ""
-            Else
-                pClsMain1.mnuRecentFil.Items(i).Header = Mid(p_RecentFile(i), 13)
-            End If
-        Next i
-        pClsMain1.mnuOptXSearch.IsEnabled = pXSearchFlg
-        TStrip1.Visible = True
-        stStrip.Visible = True
-        pClsMain1.mnuOptToolbar.IsChecked = TStrip1.Visible
-        pClsMain1.mnuOptStatusbar.IsChecked = stStrip.Visible
-
-        AddHandler pClsMain1.mnuEditGOM.Click, AddressOf mnuEditGOM_Click
-        AddHandler pClsMain1.mnuSearchDlg.Click, AddressOf mnuSearchDlg_Click
-        AddHandler pClsMain1.mnuD2Conv.Click, AddressOf mnuD2Conv_Click
-        AddHandler pClsMain1.mnuOptToolbar.Click, AddressOf mnuOptToolbar_Click
-        AddHandler pClsMain1.mnuOptStatusbar.Click, AddressOf mnuOptStatusBar_Click
-        AddHandler pClsMain1.mnuOptFormat.Click, AddressOf mnuOptFormat_Click
-        AddHandler pClsMain1.mnuOptXSearch.Click, AddressOf mnuOptXSearch_Click
-        AddHandler pClsMain1.mnuHelpStatistics.Click, AddressOf mnuHelpStatistics_Click
-        AddHandler pClsMain1.mnuHelpManual.Click, AddressOf mnuHelpManual_Click
-        AddHandler pClsMain1.mnuHelpAbout.Click, AddressOf mnuHelpAbout_Click
-        AddHandler pClsMain1.mnuExit.Click, AddressOf mnuFileExit_Click
-
-        Me.Controls.Add(pElementHostMain1)
-
-        '---BackGrounds
-        iColor = pClsMain1.RibbonMain1.Background
-        ' Every state brush equals the normal background, so hover, focus, press and check show no
-        ' change.
-        pClsMain1.RibbonMain1.MouseOverBackground = iColor
-        pClsMain1.RibbonMain1.MouseOverBorderBrush = iColor
-        pClsMain1.RibbonMain1.FocusedBackground = iColor
-        pClsMain1.RibbonMain1.FocusedBorderBrush = iColor
-        pClsMain1.RibbonMain1.PressedBackground = iColor
-        pClsMain1.RibbonMain1.PressedBorderBrush = iColor
-        pClsMain1.RibbonMain1.CheckedBackground = iColor
-        pClsMain1.RibbonMain1.CheckedBorderBrush = iColor
-        pClsMain1.RibbonMain1.ContextMenu.Visibility = System.Windows.Visibility.Collapsed
-        pClsMain1.btn1.Background = iColor
-        pClsMain1.btn1.BorderBrush = iColor
-        pClsMain1.btn1.MouseOverBackground = iColor
-        pClsMain1.btn1.MouseOverBorderBrush = iColor
-        pClsMain1.btn1.FocusedBackground = iColor
-        pClsMain1.btn1.FocusedBorderBrush = iColor
-        pClsMain1.btn1.PressedBackground = iColor
-        pClsMain1.btn1.PressedBorderBrush = iColor
-        pClsMain1.btn1.ContextMenu.Visibility = System.Windows.Visibility.Collapsed
-        pClsMain1.btn1.ToolTip = "Recent Cards"
-        pClsMain1.mnuEditGOM.Background = iColor
-        pClsMain1.mnuEditGOM.BorderBrush = iColor
-        pClsMain1.mnuEditGOM.MouseOverBackground = iColor
-        pClsMain1.mnuEditGOM.MouseOverBorderBrush = iColor
-        pClsMain1.mnuEditGOM.FocusedBackground = iColor
-        pClsMain1.mnuEditGOM.FocusedBorderBrush = iColor
-        pClsMain1.mnuEditGOM.PressedBackground = iColor
-        pClsMain1.mnuEditGOM.PressedBorderBrush = iColor
-        pClsMain1.mnuSearchDlg.Background = iColor
-        pClsMain1.mnuSearchDlg.BorderBrush = iColor
-        pClsMain1.mnuSearchDlg.MouseOverBackground = iColor
-        pClsMain1.mnuSearchDlg.MouseOverBorderBrush = iColor
-        pClsMain1.mnuSearchDlg.FocusedBackground = iColor
-        pClsMain1.mnuSearchDlg.FocusedBorderBrush = iColor
-        pClsMain1.mnuSearchDlg.PressedBackground = iColor
-        pClsMain1.mnuSearchDlg.PressedBorderBrush = iColor
-        pClsMain1.mnuD2Conv.Background = iColor
-        pClsMain1.mnuD2Conv.BorderBrush = iColor
-        pClsMain1.mnuD2Conv.MouseOverBackground = iColor
-        pClsMain1.mnuD2Conv.MouseOverBorderBrush = iColor
-        pClsMain1.mnuD2Conv.FocusedBackground = iColor
-        pClsMain1.mnuD2Conv.FocusedBorderBrush = iColor
-        pClsMain1.mnuD2Conv.PressedBackground = iColor
-        pClsMain1.mnuD2Conv.PressedBorderBrush = iColor
-        pClsMain1.btn5.Background = iColor
-        pClsMain1.btn5.BorderBrush = iColor
-        pClsMain1.btn5.MouseOverBackground = iColor
-        pClsMain1.btn5.MouseOverBorderBrush = iColor
-        pClsMain1.btn5.FocusedBackground = iColor
-        pClsMain1.btn5.FocusedBorderBrush = iColor
-        pClsMain1.btn5.PressedBackground = iColor
-        pClsMain1.btn5.PressedBorderBrush = iColor
-        pClsMain1.btn6.Background = iColor
-        pClsMain1.btn6.BorderBrush = iColor
-        pClsMain1.btn6.MouseOverBackground = iColor
-        pClsMain1.btn6.MouseOverBorderBrush = iColor
-        pClsMain1.btn6.FocusedBackground = iColor
-        pClsMain1.btn6.FocusedBorderBrush = iColor
-        pClsMain1.btn6.PressedBackground = iColor
-        pClsMain1.btn6.PressedBorderBrush = iColor
-        pClsMain1.mnuExit.Background = iColor
-        pClsMain1.mnuExit.BorderBrush = iColor
-        pClsMain1.mnuExit.MouseOverBackground = iColor
-        pClsMain1.mnuExit.MouseOverBorderBrush = iColor
-        pClsMain1.mnuExit.FocusedBackground = iColor
-        pClsMain1.mnuExit.FocusedBorderBrush = iColor
-        pClsMain1.mnuExit.PressedBackground = iColor
-        pClsMain1.mnuExit.PressedBorderBrush = iColor
+        Call sub_MakeRibbon()
 
         ' A count of -1 with a one-slot array marks an empty list. wUsNo and wTpNo below follow
         ' the same rule.
