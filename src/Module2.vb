@@ -20,7 +20,7 @@ Module Module2
         Dim RegPos As Short
         Dim FH As Integer
         Dim Open As String
-        RegPos = InStrRev(My.Application.Info.DirectoryPath, "\")
+        RegPos = Math.Max(InStrRev(My.Application.Info.DirectoryPath, "\"), InStrRev(My.Application.Info.DirectoryPath, "/"))
         ' The working folder is a sibling of the application folder. For example, C:\Apps\PDF2plus
         ' gives C:\Apps\PDF2plusWorking.
         cSavePath = Mid(My.Application.Info.DirectoryPath, 1, RegPos - 1) & "\PDF2plusWorking"

@@ -1,0 +1,32 @@
+/*
+ * Stand-in for the few USER32 and gdi32 calls that the program makes on paths that run on
+ * Linux (Module2.Main's screen metrics, frmMenu's SetWindowPos, frmResult's GetAsyncKeyState).
+ * Built with gcc when the build is not on Windows and mapped by dllmap in App.config.
+ * It does no Windows work: it answers plainly for a screen of the Xvfb size (1280 x 1024
+ * pixels at 96 dpi) and reports success.
+ */
+#define SCREEN_W 1280
+#define SCREEN_H 1024
+#define DPI 96
+
+int GetDC(int hWnd) { return 1; }
+
+int ReleaseDC(int hWnd, int hDc) { return 1; }
+
+int GetDeviceCaps(int hDc, int nIndex)
+{
+    switch (nIndex) {
+    case 4: return (int)(SCREEN_W * 25.4 / DPI + 0.5);  /* HORZSIZE, mm */
+    case 6: return (int)(SCREEN_H * 25.4 / DPI + 0.5);  /* VERTSIZE, mm */
+    case 8: return SCREEN_W;                            /* HORZRES */
+    case 10: return SCREEN_H;                           /* VERTRES */
+    case 12: return 24;                                 /* BITSPIXEL */
+    case 14: return 1;                                  /* PLANES */
+    case 88: case 90: return DPI;                       /* LOGPIXELSX, LOGPIXELSY */
+    }
+    return 0;
+}
+
+int SetWindowPos(int hWnd, int hWndInsertAfter, int x, int y, int cx, int cy, int wFlags) { return 1; }
+
+short GetAsyncKeyState(int vKey) { return 0; }
