@@ -402,8 +402,328 @@ Partial Friend Class frmDocument
 
     End Sub
 
-    ' Builds the card shown in the window: written under the issue "Card window".
+    ''' <summary>
+    ''' Builds the card pPIDNum in this window from the routines frmOldDoc.CardMakeMainOld and
+    ''' CardPrint use: status and title, the seven tabs in CardPrint's order with the quality mark
+    ''' in the first, the peak list in the unit of pLblDsp, and the chart. Positions are twips, as
+    ''' Sub_DrawString takes them; pFont is set back to the card font after every other font.
+    ''' </summary>
     Private Sub CardMakeMainNew()
+        Dim pCommand As New System.Data.Odbc.OdbcCommand
+        Dim pReader As System.Data.Odbc.OdbcDataReader
+        Dim wGRP As System.Drawing.Graphics
+        Dim wFontName As String = "Microsoft Sans Serif"
+        Dim wFont As New System.Drawing.Font(wFontName, 8.25!, FontStyle.Regular)
+        Dim wSymbol As New System.Drawing.Font("Symbol", 8.25!, FontStyle.Regular)
+        Dim tRich As System.Windows.Forms.RichTextBox
+        Dim wQual As String = ""
+        Dim s1 As String = "", s2 As String = "", s3 As String = "", s4 As String = "", s5 As String = ""
+        Dim wY As Single
+        Dim wUnit As Short
+        Dim Patns As Short
+
+        'Status of the card
+        pCommand.Connection = aCn
+        pCommand.CommandText = "SELECT * FROM Tbl_Cellpar WHERE ProductID = ?"
+        pCommand.Parameters.AddWithValue("@ProductID", If(pPIDNum, ""))
+        pReader = pCommand.ExecuteReader()
+        If pReader.HasRows Then
+            pReader.Read()
+            pSTCode = Trim(IIf(IsDBNull(pReader.Item("StatusCode")), "", pReader.Item("StatusCode")))
+            pDBCode = Trim(IIf(IsDBNull(pReader.Item("DBCODE")), "", pReader.Item("DBCODE")))
+            pCSCode = Trim(IIf(IsDBNull(pReader.Item("XTSLSYS")), "", pReader.Item("XTSLSYS")))
+        End If
+        pReader.Close()
+        pCommand.CommandText = "SELECT * FROM Tbl_CFORM_Search WHERE ProductID = ?"
+        pReader = pCommand.ExecuteReader()
+        If pReader.HasRows Then
+            pReader.Read()
+            wQual = Trim(IIf(IsDBNull(pReader.Item("QualFinal")), "", pReader.Item("QualFinal")))
+        End If
+        pReader.Close()
+
+        'Wavelength as Activated takes it, then the title that Activated, ChartMakeMain and the
+        'printing read by position (number from 13, wavelength from 47)
+        If pWlength <= 0 Then
+            If pUDefWlength > 0 Then
+                pWlength = pUDefWlength
+            Else
+                Call CardRad(s1, s2, s3)
+                pWlength = IIf(Val(s2) <= 0, 1.54056, Val(s2))
+            End If
+        End If
+        Me.Text = "PDF Number: " & Mid(pPIDNum, 1, 2) & "-" & Mid(pPIDNum, 3, 3) & "-" & Mid(pPIDNum, 6, 4) & IIf(pDBCode = "D", " [Deleted]", "          ") & "  Wavelength:" & pWlength
+
+        'Tab 1: quality mark, formula, names
+        wGRP = Fnc_AutoRedraw(tabCard1)
+        pFont = wFont
+        Select Case wQual
+            Case "S"
+                s1 = "Quality ="
+            Case "I"
+                s1 = "Quality = i"
+            Case "O", "C", "R", "H", "P", "G", "M"
+                s1 = "Quality = " & wQual
+            Case Else
+                s1 = ""
+        End Select
+        Sub_DrawString(wGRP, s1, 120, 120)
+        If wQual = "S" Then
+            pFont = New System.Drawing.Font(wFontName, 12, FontStyle.Bold)
+            Sub_DrawString(wGRP, "*", 1100, 160)
+            pFont = wFont
+        End If
+        Call CardFmlaMak(s1, s2, s3, s4)
+        Sub_DrawString(wGRP, "Formula", 120, 480)
+        Call CnvPicode(2, 0, s1)
+        Call CardFmlaSet(wGRP, s1, wFontName, 1020, 480)
+        pFont = wFont
+        Sub_DrawString(wGRP, "Name", 120, 900)
+        Call CnvPicode(2, 0, s2)
+        txtChemicalName.Text = s2
+        tRich = txtChemicalName
+        Call RtextPicode(tRich, wSymbol)
+        Sub_DrawString(wGRP, "Mineral", 120, 1800)
+        Sub_DrawString(wGRP, "  Name", 120, 1980)
+        Call CdRefPicode(wGRP, wFontName, 8.25!, s3, 1020, 1800, 5500)
+        pFont = wFont
+        Sub_DrawString(wGRP, "Also", 120, 2130)
+        Sub_DrawString(wGRP, "  Called", 120, 2310)
+        Call CnvPicode(2, 0, s4)
+        txtAlsoCalled.Text = s4
+        tRich = txtAlsoCalled
+        Call RtextPicode(tRich, wSymbol)
+
+        'Tab 2: experimental conditions and primary reference
+        wGRP = Fnc_AutoRedraw(tabCard2)
+        Sub_DrawString(wGRP, "Rad.", 120, 120)
+        Call CardRad(s1, s2, s3)
+        Call CnvPicode(2, 0, s1)
+        Call PrintPicode(wGRP, s1, wFontName, 8.25!, 600, 120)
+        pFont = wSymbol
+        Sub_DrawString(wGRP, "l", 1800, 120)
+        pFont = wFont
+        Sub_DrawString(wGRP, s2, 2040, 120)
+        Sub_DrawString(wGRP, "Filter", 3240, 120)
+        Call CardFilter(s1)
+        Sub_DrawString(wGRP, s1, 3720, 120)
+        Sub_DrawString(wGRP, "d-sp", 5040, 120)
+        s4 = ""
+        Call Carddsp(s1, s4)
+        Sub_DrawString(wGRP, s1, 5520, 120)
+        Sub_DrawString(wGRP, "Cut off", 120, 420)
+        Sub_DrawString(wGRP, s3, 840, 420)
+        Sub_DrawString(wGRP, "Int.", 1920, 420)
+        Call CardInt(s1)
+        Sub_DrawString(wGRP, s1, 2280, 420)
+        Sub_DrawString(wGRP, "I/Icor.", 4080, 420)
+        Call CardIIcor(s1)
+        Sub_DrawString(wGRP, s1, 4680, 420)
+        Sub_DrawString(wGRP, "Ref.", 120, 720)
+        s1 = "  "
+        Call CardRefeMak(s1, s2)
+        wY = 720
+        Call CardRefeSet(wGRP, s2, 600, wY, 5880)
+        Sub_DrawString(wGRP, "Camera Diameter", 120, wY + 300)
+        Sub_DrawString(wGRP, s4, 1440, wY + 300)
+
+        'Tab 3: author's cell
+        wGRP = Fnc_AutoRedraw(tabCard3)
+        Sub_DrawString(wGRP, "Sys.", 120, 120)
+        Call CardSystem(s1)
+        Sub_DrawString(wGRP, s1, 600, 120)
+        Sub_DrawString(wGRP, "S.G.", 2280, 120)
+        Sub_DrawString(wGRP, "Aspect", 4440, 120)
+        Call CardSGGet(0, s1, s2)
+        Call CardSGSet(wGRP, s1, s2, 2760, 120)
+        Sub_DrawString(wGRP, "a", 120, 360)
+        Sub_DrawString(wGRP, "b", 1440, 360)
+        Sub_DrawString(wGRP, "c", 2760, 360)
+        Sub_DrawString(wGRP, "A", 4080, 360)
+        Sub_DrawString(wGRP, "C", 5400, 360)
+        Call CardABCAC(0, s1, s2, s3, s4, s5)
+        Sub_DrawString(wGRP, s1, 360, 360)
+        Sub_DrawString(wGRP, s2, 1680, 360)
+        Sub_DrawString(wGRP, s3, 3000, 360)
+        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s4)), 4440, 360)
+        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s5)), 5760, 360)
+        pFont = wSymbol
+        Sub_DrawString(wGRP, "a", 120, 600)
+        Sub_DrawString(wGRP, "b", 1440, 600)
+        Sub_DrawString(wGRP, "g", 2760, 600)
+        pFont = wFont
+        Sub_DrawString(wGRP, "Z", 4080, 600)
+        Call CardABCZ(0, s1, s2, s3, s4)
+        Sub_DrawString(wGRP, s1, 360, 600)
+        Sub_DrawString(wGRP, s2, 1680, 600)
+        Sub_DrawString(wGRP, s3, 3000, 600)
+        Sub_DrawString(wGRP, s4, 4440, 600)
+        Sub_DrawString(wGRP, "Volume", 120, 840)
+        Sub_DrawString(wGRP, "mp", 3240, 840)
+        Call CardVolume(0, s1, s2)
+        Sub_DrawString(wGRP, s1, 840, 840)
+        Call CnvPicode(2, 0, s2)
+        Call PrintPicode(wGRP, s2, wFontName, 8.25!, 3600, 840)
+        Sub_DrawString(wGRP, "Ref.", 120, 1080)
+        s1 = "UC"
+        Call CardRefeMak(s1, s2)
+        wY = 1080
+        If Len(s2) <> 0 Then
+            Call CardRefeSet(wGRP, s2, 600, wY, 5880)
+        ElseIf pCSCode <> "X" Then
+            Sub_DrawString(wGRP, "Ibid.", 600, wY)
+        End If
+        wY = wY + 360
+        Sub_DrawString(wGRP, "Dx", 120, wY)
+        Call CardDxDm(s1, s2)
+        Sub_DrawString(wGRP, s1, 480, wY)
+        Sub_DrawString(wGRP, "Dm", 1440, wY)
+        Sub_DrawString(wGRP, s2, 1800, wY)
+        Sub_DrawString(wGRP, "SS/FOM:", 2760, wY)
+        Call CardSSFOMGet(s1, s2, s3, s4)
+        Call CardSSFOMSet(wGRP, 3540, wY, s1, s2, s3, s4)
+        wY = wY + 240
+        Call CardRfactor(s1, s2, s3)
+        Sub_DrawString(wGRP, IIf(Trim(s2) <> "", "sigma(Iobs)=+/-", "R-factor:"), 120, wY)
+        Sub_DrawString(wGRP, IIf(Trim(s2) <> "", s2, s1), 1200, wY)
+        Sub_DrawString(wGRP, "Error:", 2760, wY)
+        Sub_DrawString(wGRP, s3, 3540, wY)
+
+        'Tab 4: calculated cell and reduced cell
+        wGRP = Fnc_AutoRedraw(tabCard4)
+        Sub_DrawString(wGRP, "S.G.", 120, 120)
+        Call CardSGGet(1, s1, s2)
+        Call CardSGSet(wGRP, s1, s2, 600, 120)
+        Sub_DrawString(wGRP, "Cell Parameters:", 120, 360)
+        Sub_DrawString(wGRP, "a", 120, 600)
+        Sub_DrawString(wGRP, "b", 1440, 600)
+        Sub_DrawString(wGRP, "c", 2760, 600)
+        Sub_DrawString(wGRP, "A", 4080, 600)
+        Sub_DrawString(wGRP, "C", 5400, 600)
+        Call CardABCAC(1, s1, s2, s3, s4, s5)
+        Sub_DrawString(wGRP, s1, 360, 600)
+        Sub_DrawString(wGRP, s2, 1680, 600)
+        Sub_DrawString(wGRP, s3, 3000, 600)
+        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s4)), 4440, 600)
+        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s5)), 5760, 600)
+        pFont = wSymbol
+        Sub_DrawString(wGRP, "a", 120, 840)
+        Sub_DrawString(wGRP, "b", 1440, 840)
+        Sub_DrawString(wGRP, "g", 2760, 840)
+        pFont = wFont
+        Sub_DrawString(wGRP, "Z", 4080, 840)
+        Call CardABCZ(1, s1, s2, s3, s4)
+        Sub_DrawString(wGRP, s1, 360, 840)
+        Sub_DrawString(wGRP, s2, 1680, 840)
+        Sub_DrawString(wGRP, s3, 3000, 840)
+        Sub_DrawString(wGRP, s4, 4440, 840)
+        Sub_DrawString(wGRP, "Volume", 120, 1080)
+        Sub_DrawString(wGRP, "Molecular Weight", 2280, 1080)
+        Call CardVolume(1, s1, s2)
+        Sub_DrawString(wGRP, s1, 840, 1080)
+        Sub_DrawString(wGRP, s2, 3600, 1080)
+        Sub_DrawString(wGRP, "Reduced Cell:", 120, 1380)
+        Sub_DrawString(wGRP, "a", 120, 1620)
+        Sub_DrawString(wGRP, "b", 1440, 1620)
+        Sub_DrawString(wGRP, "c", 2760, 1620)
+        Sub_DrawString(wGRP, "Volume", 4080, 1620)
+        Call CardABCAC(2, s1, s2, s3, s4, s5)
+        Sub_DrawString(wGRP, s1, 360, 1620)
+        Sub_DrawString(wGRP, s2, 1680, 1620)
+        Sub_DrawString(wGRP, s3, 3000, 1620)
+        Call CardVolume(2, s4, s5)
+        Sub_DrawString(wGRP, s4, 4800, 1620)
+        pFont = wSymbol
+        Sub_DrawString(wGRP, "a", 120, 1860)
+        Sub_DrawString(wGRP, "b", 1440, 1860)
+        Sub_DrawString(wGRP, "g", 2760, 1860)
+        pFont = wFont
+        Call CardABCZ(2, s1, s2, s3, s4)
+        Sub_DrawString(wGRP, s1, 360, 1860)
+        Sub_DrawString(wGRP, s2, 1680, 1860)
+        Sub_DrawString(wGRP, s3, 3000, 1860)
+
+        'Tab 5: optical data, only when the card has some
+        wGRP = Fnc_AutoRedraw(tabCard5)
+        Call CardOpticalGet(s1, s2, s3, s4, s5)
+        If Trim(s1) <> "" Or Trim(s2) <> "" Or Trim(s3) <> "" Or Trim(s4) <> "" Or Trim(s5) <> "" Then
+            pFont = wSymbol
+            Sub_DrawString(wGRP, "ea", 120, 120)
+            Sub_DrawString(wGRP, "hwb", 1440, 120)
+            Sub_DrawString(wGRP, "eg", 2760, 120)
+            pFont = wFont
+            Sub_DrawString(wGRP, "Sign", 4200, 120)
+            Sub_DrawString(wGRP, "2V", 5500, 120)
+            Call CnvPicode(2, 0, s1)
+            Call PrintPicode(wGRP, s1, wFontName, 8.25!, 480, 120)
+            Call CnvPicode(2, 0, s2)
+            Call PrintPicode(wGRP, s2, wFontName, 8.25!, 1920, 120)
+            Call CnvPicode(2, 0, s3)
+            Call PrintPicode(wGRP, s3, wFontName, 8.25!, 3120, 120)
+            Call CnvPicode(2, 0, s4)
+            Call PrintPicode(wGRP, s4, wFontName, 8.25!, 4680, 120)
+            Call CnvPicode(2, 0, s5)
+            Call PrintPicode(wGRP, s5, wFontName, 8.25!, 5760, 120)
+            Sub_DrawString(wGRP, "Ref.", 120, 420)
+            s1 = "OP"
+            Call CardRefeMak(s1, s2)
+            Call CardRefeSet(wGRP, IIf(Len(s2) <> 0, s2, "Ibid."), 600, 420, 5880)
+        End If
+
+        'Tab 6: CAS, Pearson, mineral and zeolite classes, cross references
+        wGRP = Fnc_AutoRedraw(tabCard6)
+        Sub_DrawString(wGRP, "CAS Number", 120, 120)
+        Call CardCasPearson(s1, s2)
+        Sub_DrawString(wGRP, s1, 1440, 120)
+        Sub_DrawString(wGRP, "Pearson", 120, 420)
+        Sub_DrawString(wGRP, s2, 1440, 420)
+        Sub_DrawString(wGRP, "Cross-References", 3240, 420)
+        Sub_DrawString(wGRP, "Mineral Classification", 120, 1320)
+        Call CardChmicalClass(s1)
+        wY = 1320
+        Call CardRefeSet(wGRP, s1, 1980, wY, 4560)
+        wY = wY + 300
+        Sub_DrawString(wGRP, "Zeolite Classification", 120, wY)
+        Call CardZeolite(s1)
+        Call CardRefeSet(wGRP, s1, 1980, wY, 4560)
+        Call CardCrossRefMak(s1, s2, s3)
+        If Trim(s2) <> "" Then s1 = s1 & ", " & s2
+        If Trim(s3) <> "" Then s1 = s1 & ", " & s3
+        If Trim(s1) <> "" Then Call CardCrossRefDGV(s1, dgvCrossRef)
+
+        'Tab 7: comments
+        Call CardComments(s1)
+        Call CnvPicode(2, 0, s1)
+        Call PrinterPicture(2, s1, s2)
+        txtCardComment.Text = vbCrLf + s2
+        tRich = txtCardComment
+        Call RtextPicode(tRich, New System.Drawing.Font("Symbol", 8))
+
+        'Peak list in the unit of pLblDsp
+        Select Case pLblDsp
+            Case "2q"
+                lblDsp.Font = New System.Drawing.Font("Symbol", 10, FontStyle.Bold)
+                lblDsp.Text = "2q"
+                wUnit = 1
+            Case "SS"
+                lblDsp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+                lblDsp.Text = "SS"
+                wUnit = 2
+            Case "Q"
+                lblDsp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9, FontStyle.Bold)
+                lblDsp.Text = "Q"
+                wUnit = 3
+            Case Else
+                lblDsp.Text = ""
+                wUnit = 0
+        End Select
+        Patns = CardPatternMake(wUnit, pWlength)
+        Call PatternSet(Patns)
+        Call CardPatternSetPic(picCard2, Patns, w_CLine, 0)
+
+        'Chart
+        Call ChartMakeMain(picChart.CreateGraphics())
+
     End Sub
 
     Private Sub frmDocument_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -819,7 +819,7 @@ Result_Error:
         End If
     End Sub
     '----- Disign User Window                                  '20131102
-    Private Sub DataGridView1_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
+    Private Sub DataGridView1_CellPainting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvReport.CellPainting
         Dim brush As New SolidBrush(dgvReport.ColumnHeadersDefaultCellStyle.BackColor)
         Dim pen1 As New Pen(dgvReport.GridColor, 1)
         If e.RowIndex = 0 Then

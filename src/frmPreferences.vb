@@ -615,7 +615,7 @@ Friend Class frmPreferences
         End If
 
     End Sub
-    Private Sub lstSrch_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub lstSrch_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstSrch.DoubleClick
         Dim index As Short = lstSrch.SelectedIndex
         If index = -1 Then Exit Sub
         ' Runs only the double-clicked row: list row index maps to entry index + 1. It then
