@@ -117,6 +117,36 @@ Public Class AppFixture
             Sql(aCn, "INSERT INTO Tbl_Spacings (ProductID, D, i) VALUES (?, ?, ?)", pdf, d(k), i(k))
         Next
     End Sub
+
+    ''' <summary>
+    ''' Removes what a test class added: the index rows of RN from..to in WinPDF2.mdb and the card rows
+    ''' whose ProductID starts with prefix in the card database.
+    ''' </summary>
+    Public Shared Sub RemoveCards(ByVal rnFrom As Integer, ByVal rnTo As Integer, ByVal prefix As String)
+        For Each t As String In GetTables(pCn)
+            If t.StartsWith("PDFS", StringComparison.OrdinalIgnoreCase) And t.ToUpper <> "PDFS22" Or t.ToUpper = "PDF2LIST" Then
+                Sql(pCn, "DELETE FROM " & t & " WHERE RN BETWEEN ? AND ?", rnFrom, rnTo)
+            End If
+        Next
+        For Each t As String In GetTables(aCn)
+            If t.ToUpper.StartsWith("TBL_") AndAlso Not (t.ToUpper.EndsWith("TBL") Or t.ToUpper = "TBL_CODENS") Then
+                Sql(aCn, "DELETE FROM " & t & " WHERE ProductID LIKE ?", prefix & "%")
+            End If
+        Next
+    End Sub
+
+    Private Shared Function GetTables(ByVal cn As Object) As List(Of String)
+        Dim c As Object = If(TypeOf cn Is OdbcConnection, CObj(New OdbcCommand()), cn.CreateCommand())
+        c.Connection = cn
+        c.CommandText = "SELECT name FROM sqlite_master WHERE type = 'table'"
+        Dim names As New List(Of String)
+        Dim rd As Object = c.ExecuteReader
+        Do While rd.Read
+            names.Add(CStr(rd(0)))
+        Loop
+        rd.Close()
+        Return names
+    End Function
 End Class
 
 <CollectionDefinition("App")>
