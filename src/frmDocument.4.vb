@@ -122,8 +122,6 @@ Partial Friend Class frmDocument
 
         Dim sngR As Graphics
 
-        Dim pClsDocu1 As UserControlDocu1
-
         sngR = CreateGraphics()
 
 
@@ -444,13 +442,11 @@ Partial Friend Class frmDocument
 
         'Wavelength as Activated takes it, then the title that Activated, ChartMakeMain and the
         'printing read by position (number from 13, wavelength from 47)
-        If pWlength <= 0 Then
-            If pUDefWlength > 0 Then
-                pWlength = pUDefWlength
-            Else
-                Call CardRad(s1, s2, s3)
-                pWlength = IIf(Val(s2) <= 0, 1.54056, Val(s2))
-            End If
+        If pUDefWlength > 0 Then
+            pWlength = pUDefWlength
+        Else
+            Call CardRad(s1, s2, s3)
+            pWlength = IIf(Val(s2) <= 0, 1.54056, Val(s2))
         End If
         Me.Text = "PDF Number: " & Mid(pPIDNum, 1, 2) & "-" & Mid(pPIDNum, 3, 3) & "-" & Mid(pPIDNum, 6, 4) & IIf(pDBCode = "D", " [Deleted]", "          ") & "  Wavelength:" & pWlength
 
@@ -699,22 +695,15 @@ Partial Friend Class frmDocument
         tRich = txtCardComment
         Call RtextPicode(tRich, New System.Drawing.Font("Symbol", 8))
 
-        'Peak list in the unit of pLblDsp
+        'Peak list in the unit of pLblDsp (Load has set lblDsp)
         Select Case pLblDsp
             Case "2q"
-                lblDsp.Font = New System.Drawing.Font("Symbol", 10, FontStyle.Bold)
-                lblDsp.Text = "2q"
                 wUnit = 1
             Case "SS"
-                lblDsp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9, FontStyle.Bold)
-                lblDsp.Text = "SS"
                 wUnit = 2
             Case "Q"
-                lblDsp.Font = New System.Drawing.Font("Microsoft Sans Serif", 9, FontStyle.Bold)
-                lblDsp.Text = "Q"
                 wUnit = 3
             Case Else
-                lblDsp.Text = ""
                 wUnit = 0
         End Select
         Patns = CardPatternMake(wUnit, pWlength)

@@ -264,14 +264,12 @@ err_mnuCPCurrent_Click:
     ''' <summary>
     ''' Closing one card drops its own PdfDat entry (found by the number in the title), so that
     ''' PdfDat(0..PdfDatNo) keeps one entry per open card for sub_SetFormPosition. While PdfDtFlg is
-    ''' set the caller closes every card and keeps or empties PdfDat itself. One card fewer is again
-    ''' under the limit PdfSeek set by disabling p_CmdMenu(3).
+    ''' set the caller closes every card and keeps or empties PdfDat itself.
     ''' </summary>
     Private Sub frmDocument_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim wCnt, wNxt As Short
         Dim wPIDNum As String
 
-        p_CmdMenu(3).Enabled = True
         If PdfDtFlg Then Exit Sub
 
         wPIDNum = Mid(Me.Text, 13, 2) & Mid(Me.Text, 16, 3) & Mid(Me.Text, 20, 4)
@@ -281,7 +279,6 @@ err_mnuCPCurrent_Click:
                     PdfDat(wNxt) = PdfDat(wNxt + 1)
                 Next wNxt
                 PdfDatNo = PdfDatNo - 1
-                If PdfDatNo >= 0 Then ReDim Preserve PdfDat(PdfDatNo)
                 Exit For
             End If
         Next wCnt
