@@ -2,7 +2,8 @@
 ' on Windows: Jet can't be had here and Mono's OleDb is not implemented. It hands the work on to
 ' System.Data.Odbc with the SQLite3 ODBC driver: "Provider=...;Data Source=<path>.mdb" opens the
 ' SQLite file at that path. It translates only the Jet SQL the program sends that SQLite lacks:
-' SELECT ... INTO t FROM ..., SELECT TOP n ..., and the tables schema query.
+' SELECT ... INTO t FROM ..., SELECT TOP n ..., ALTER TABLE t ADD COLUMN with several columns
+' (one ALTER a column here), and the tables schema query.
 Imports System.Data.Odbc
 Imports System.Text.RegularExpressions
 
@@ -103,10 +104,10 @@ Namespace Global.System.Data.OleDb
         End Property
 
         ' Hands the command on to ODBC as it stands when it runs, Jet SQL translated.
-        Friend Function Ready() As OdbcCommand
+        Friend Function Ready(Optional ByVal sql As String = Nothing) As OdbcCommand
             Odbc.Connection = Connection.Odbc
             Odbc.Transaction = If(Transaction Is Nothing, Nothing, Transaction.Odbc)
-            Odbc.CommandText = JetToSQLite(CommandText)
+            Odbc.CommandText = JetToSQLite(If(sql, CommandText))
             Return Odbc
         End Function
 
@@ -119,6 +120,13 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
+            Dim m As Match = Regex.Match(CommandText, "^\s*(ALTER\s+TABLE\s+\S+\s+ADD\s+COLUMN\s)(.*,.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If m.Success Then
+                For Each sCol As String In Regex.Split(m.Groups(2).Value, ",(?![^(]*\))")
+                    Ready(m.Groups(1).Value & sCol).ExecuteNonQuery()
+                Next
+                Return 0
+            End If
             Return Ready().ExecuteNonQuery()
         End Function
 
