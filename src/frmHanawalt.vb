@@ -866,9 +866,6 @@ Result_Error:
 
         Dim wIdxa As Integer
         Dim wStatus As String = ""
-        If dgvResult.CurrentRow.Index = 0 Then
-            Return
-        End If
 
         wIdxa = dgvResult.CurrentCell.RowIndex
         wPIDNum = CStr(dgvResult.Item(2, wIdxa).Value)
