@@ -1098,14 +1098,16 @@ ErrTrap:
             ' Column alignment relies on Its filling 5 characters.
             outstr = outstr & "|" & DInfo(i).dth & Space(10 - Len(DInfo(i).dth)) & "| "
             outstr = outstr & DInfo(i).Its & " |" & Space(4)
-            ' On a flagged line the first character of H_1 becomes "[" and a "]" follows L_1. The
-            ' column stays 19 wide only when H_1, K_1 and L_1 together fill 10 characters.
-            outstr = outstr & IIf(DInfo(i).Flg <> 0, "[" & Mid(DInfo(i).H_1, 2), DInfo(i).H_1) & DInfo(i).K_1 & DInfo(i).L_1
+            ' CardPatternMake keeps h, k and l trimmed; each is right-aligned in 3 columns here, so
+            ' the column stays 19 wide. On a flagged line "[" takes the first column and "]" follows.
+            strWk = String.Format("{0,3}{1,3}{2,3} ", Trim(DInfo(i).H_1), Trim(DInfo(i).K_1), Trim(DInfo(i).L_1))
+            outstr = outstr & IIf(DInfo(i).Flg <> 0, "[" & Mid(strWk, 2), strWk)
             outstr = outstr & IIf(DInfo(i).Flg <> 0, "]", " ") & Space(4) & "||"
             If intRow + i <= intCnt Then
                 outstr = outstr & DInfo(intRow + i).dth & Space(10 - Len(DInfo(intRow + i).dth)) & "| "
                 outstr = outstr & DInfo(intRow + i).Its & " |" & Space(4)
-                outstr = outstr & IIf(DInfo(intRow + i).Flg <> 0, "[" & Mid(DInfo(intRow + i).H_1, 2), DInfo(intRow + i).H_1) & DInfo(intRow + i).K_1 & DInfo(intRow + i).L_1
+                strWk = String.Format("{0,3}{1,3}{2,3} ", Trim(DInfo(intRow + i).H_1), Trim(DInfo(intRow + i).K_1), Trim(DInfo(intRow + i).L_1))
+                outstr = outstr & IIf(DInfo(intRow + i).Flg <> 0, "[" & Mid(strWk, 2), strWk)
                 outstr = outstr & IIf(DInfo(intRow + i).Flg <> 0, "]", " ") & Space(4) & "|" & vbCrLf
             Else
                 outstr = outstr & Space(10) & "|" & Space(7) & "|" & Space(19) & "|" & vbCrLf
