@@ -244,7 +244,7 @@ GErr:
     Private Sub udnSG_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles udnSG.KeyDown
         Dim KeyCode As Short = e.KeyCode
         Dim Shift As Short = e.KeyData \ &H10000
-        If KeyCode = 40 Or KeyCode = 13 Then SearchRef()
+        If KeyCode = 40 Or KeyCode = 13 Then SearchSGroup()
     End Sub
 
     Private Sub udnTo_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles udnTo.KeyDown

@@ -22,7 +22,7 @@ Partial Friend Class frmOptions
         End If
     End Sub
 
-    Private Sub udnSG_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub udnSG_Change(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles udnSG.ValueChanged
 
         Dim PDFS22_command As OleDbCommand = New OleDbCommand()
         PDFS22_command.Connection = pCn
@@ -334,23 +334,21 @@ ErrHandler:
         If Me.myOptNumeric(0).Checked = True Or Me.myOptNumeric(1).Checked = True Or Me.myOptNumeric(5).Checked = True Then
             If Me.myOptSpacings(1).Checked Then
                 Select Case Me.cmbSpacing.SelectedIndex
-                    ' Cases 0 and 1 use the same value. Any index past 7 takes the number typed in
-                    ' cmbSpacing.
+                    ' Each case is the wavelength of the list item at that index. A number typed in
+                    ' cmbSpacing (no item chosen) is taken as typed.
                     Case 0
                         slngClc = 1.54056F
                     Case 1
-                        slngClc = 1.54056F
-                    Case 2
                         slngClc = 1.54184F
-                    Case 3
+                    Case 2
                         slngClc = 2.2897F
-                    Case 4
+                    Case 3
                         slngClc = 1.93604F
-                    Case 5
+                    Case 4
                         slngClc = 1.78897F
-                    Case 6
+                    Case 5
                         slngClc = 0.7093F
-                    Case 7
+                    Case 6
                         slngClc = 0.55941F
                     Case Else
                         slngClc = CSng(Val(Me.cmbSpacing.Text))
