@@ -580,10 +580,10 @@ ErrTrap:
             gFInfo(fldno).sel = Val(Mid$(strFmt, fldno + 1, 1))
         Next
 
-        If GetSetting(ThisApp, ThisFmt, "SavePath", "") = "" Then
+        If GetSetting(ThisApp, ThisSav, "SavePath", "") = "" Then
             gSavePath = cSavePath
         Else
-            gSavePath = GetSetting(ThisApp, ThisFmt, "SavePath", "")
+            gSavePath = GetSetting(ThisApp, ThisSav, "SavePath", "")
         End If
 
     End Sub

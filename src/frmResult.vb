@@ -159,12 +159,6 @@ Friend Class frmResult
             wk1DT.Dispose()
             wk1DA.Dispose()
         Else
-            If dgv1.Columns.Count > 0 Then
-                For wk0Col = 0 To dgv1.Columns.Count - 1
-                    dgv1.Columns.RemoveAt(0)
-                Next
-            End If
-
             ' Without a limit the whole list is read, and pbNoShow becomes pbNoData here as well.
             If pbNoShow < 1 Then
                 pbNoShow = pbNoData
@@ -222,6 +216,11 @@ Friend Class frmResult
             ' Initialize
             mnuHfgRange.Checked = False
             wRngFlg = 0 : wRngCnt = 0 : wRngRow = 0 : wRngRfr = 0 : wRngRto = 0 : wCrdRow = 0
+            If dgv1.Columns.Count > 0 Then
+                For wk0Col = 0 To dgv1.Columns.Count - 1
+                    dgv1.Columns.RemoveAt(0)
+                Next
+            End If
             '
             dgv1.DataSource = wk1DT    ' Assign the datatable as the datagridview's data source
             '
@@ -776,7 +775,7 @@ Label1:
         wSrtFLG = 0
         wSrtStr0 = ""
         wSrtStr1 = ""
-        wSC = wSelCmb
+        wSC = Replace(wSelCmb, "PDF2LIST.", "")
         If wSC = "NAM" Then
             cmbRsltExt.SelectedIndex = 1
         Else
@@ -1017,7 +1016,7 @@ Linkerr:
     End Sub
 
     ''' <summary>
-    ''' Reloads the first result set kept in BckTableDef. NewTableDef is not touched here.
+    ''' Reloads the first result set kept in BckTableDef, into the list and into NewTableDef.
     ''' </summary>
     Private Sub cmdRsltBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdRsltBack.Click
         Dim wColor As System.Drawing.Color
@@ -1053,6 +1052,10 @@ Linkerr:
         End If
         wk1DA.Fill(wk1DT)
         pbNoRSet = wk1DT.Rows.Count
+        wk0CM.CommandText = "Delete from NewTableDef"
+        wk0CM.ExecuteNonQuery()
+        wk0CM.CommandText = "Insert into NewTableDef Select RN,PDF,QMK from BckTableDef"
+        wk0CM.ExecuteNonQuery()
         '
         If isExistsTable("wTableDef") Then
             wk0CM.CommandText = "DROP TABLE wTableDef"
@@ -1576,7 +1579,7 @@ Loaderr:
                 ' C:\data. Each card goes to <PDF ID>.txt there and replaces any file of that
                 ' name.
                 If InStr(1, gSavePath, ".", vbBinaryCompare) > 0 Then
-                    wPath = Mid$(gSavePath, 1, InStrRev(gSavePath, "\") - 1)
+                    wPath = Mid$(gSavePath, 1, Math.Max(InStrRev(gSavePath, "\"), InStrRev(gSavePath, "/")) - 1)
                 Else
                     If Trim(gSavePath) = "" Then
                         wPath = cSavePath
@@ -1933,7 +1936,8 @@ L0:
             If dgv1.Rows(i - 1).Selected = True Then
                 If wPoint.Y > 16400 Then
                     e.HasMorePages = True
-                    wPoint.Y = 500
+                    myStartRow = i
+                    Exit Sub
                 End If
                 ' Name and formula are cut to 30 characters to fit their print columns.
                 wkNM = Microsoft.VisualBasic.Left(Trim(CType(dgv1.Item(1, i - 1).Value, String)), 30)

@@ -24,7 +24,7 @@ Friend Class frmSave
         Dim TempString = gSavePath
         ' A path containing a dot is cut back to its folder, e.g. "C:\Cards\list.txt" becomes
         ' "C:\Cards".
-        If InStr(1, TempString, ".") > 0 Then TempString = Mid(TempString, 1, InStrRev(TempString, "\") - 1)
+        If InStr(1, TempString, ".") > 0 Then TempString = Mid(TempString, 1, Math.Max(InStrRev(TempString, "\"), InStrRev(TempString, "/")) - 1)
         ' An empty path keeps the dialog's own start folder.
         If TempString <> "" Then FolderBrowserDialog.SelectedPath = TempString
         RtxtSave.Text = FolderBrowserDialog.SelectedPath
