@@ -107,7 +107,7 @@ Public Class AppFixture
         Sql(pCn, "INSERT INTO PDFS01 (RN, PN) VALUES (?, ?)", rn, CInt(pdf))
         Dim dsp As String = ""
         For k As Integer = 0 To Math.Min(2, d.Length - 1)
-            dsp &= Format(d(k), "0.000") & " "
+            dsp &= Format(d(k), "0.000") & "  "
         Next
         Sql(pCn, "INSERT INTO PDF2LIST (RN, PDF, NAM, FML, DSP, SYS, QMK, DEL) VALUES (?, ?, ?, ?, ?, ?, ?, ?)", rn, pdf, UCase(name), formula, Trim(dsp), sys, qmk, "")
         Sql(aCn, "INSERT INTO Tbl_CFORM_Search (ProductID, ChemicalFormula, CompoundName, QualFinal) VALUES (?, ?, ?, ?)", pdf, formula, name, qmk)

@@ -17,7 +17,6 @@ Public Class ResultListTests
         AppFixture.AddCard(700, "000070001", "Sodium Chloride", "Na Cl", "C", "*", {2.821, 1.994, 3.258, 1.628}, {100, 55, 13, 15})
         AppFixture.AddCard(701, "000070002", "Silicon Oxide", "Si O2", "H", "I", {3.342, 4.257, 1.817, 2.457}, {100, 22, 14, 8})
         AppFixture.AddCard(702, "000070003", "Potassium Chloride", "K Cl", "C", "C", {3.146, 2.224, 1.816}, {100, 60, 20})
-        AppFixture.Sql(pCn, "UPDATE PDF2LIST SET DSP = replace(DSP, ' ', '  ') WHERE RN BETWEEN 700 AND 799")
     End Sub
 
     ''' <summary>Makes NewTableDef of this class's rows, as a search leaves it, and opens the list.</summary>
