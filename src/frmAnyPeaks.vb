@@ -863,9 +863,6 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         dgvSearch.Width = dgvSearch.Columns(0).Width * 6 + 3
 
         dgvSearch.ReadOnly = True
-        ' The last row holds the newest criterion and Add inserts before it: a real row, as Mono
-        ' keeps no values in a new row.
-        dgvSearch.AllowUserToAddRows = False
         dgvSearch.AllowUserToResizeRows = False
         dgvSearch.AllowUserToResizeColumns = False
         dgvSearch.Rows(0).DefaultCellStyle.BackColor = dgvSearch.RowHeadersDefaultCellStyle.BackColor
@@ -877,7 +874,6 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         dgvSearch.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
         dgvSearch.Rows.Clear()
-        dgvSearch.Rows.Add()
         Me.ActiveControl = txtd0
 
     End Sub
@@ -1000,7 +996,7 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         End If
 
         '--- 行追加
-        dgvSearch.Rows.Insert(dgvSearch.Rows.Count - 1, 1)
+        dgvSearch.Rows.Add()
         wRow = dgvSearch.Rows.Count - 1
         '--- 前行コピー
 
@@ -1337,7 +1333,6 @@ ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles txtI1.PreviewKe
 
     Private Sub sub_dgvClear()
         dgvSearch.Rows.Clear()
-        dgvSearch.Rows.Add()
         dgvResult.DataSource = Nothing
         cmdClear.Enabled = False
         cmdDelete.Enabled = False

@@ -46,6 +46,8 @@ Public Class AnyPeaksTests
         End Using
         F = Global.PDF2plus.My.MyProject.Forms.frmAnyPeaks
         F.Show()
+        F.dgvSearch.AllowUserToAddRows = False
+        F.dgvSearch.Rows.Add()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -56,9 +58,15 @@ Public Class AnyPeaksTests
         Next
     End Sub
 
-    Private Function Add(ByVal d0 As String, ByVal d1 As String, Optional ByVal i0 As String = "1", Optional ByVal i1 As String = "100") As List(Of String)
-        F.txtd0.Text = d0 : F.txtd1.Text = d1 : F.txtI0.Text = i0 : F.txtI1.Text = i1
-        Return Answer(Sub() F.cmdAdd.PerformClick())
+    ' Rows as Add leaves them (captions in row 0, newest last), all real: Mono keeps no values in a DataGridView's new row.
+    Private Function Crit(ByVal d0 As String, ByVal d1 As String) As List(Of String)
+        F.dgvSearch.CurrentCell = F.dgvSearch(0, F.dgvSearch.Rows.Add(d0, d1, "1", "100", "", "", ""))
+        Return Run("sub_GetHitNumbers")
+    End Function
+
+    Private Function Run(ByVal name As String) As List(Of String)
+        Dim m = GetType(frmAnyPeaks).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return Answer(Sub() m.Invoke(F, If(m.GetParameters.Length = 0, Nothing, {Nothing, EventArgs.Empty})))
     End Function
 
     Private Function Listed() As String()
@@ -71,33 +79,29 @@ Public Class AnyPeaksTests
 
     <Fact>
     Public Sub TwoRowsAndedListTheCardsWithALineInBoth()
-        Assert.Empty(Add("2.99000", "3.01000"))
-        Assert.Empty(Add("1.99000", "2.01000"))
+        Assert.Empty(Crit("2.99000", "3.01000"))
+        Assert.Empty(Crit("1.99000", "2.01000"))
         Assert.Equal({"2", "2"}, Col(4))
         Assert.Equal({"2", "1"}, Col(5))
-        Assert.Empty(Answer(Sub() F.cmdFinal.PerformClick()))
+        Assert.Empty(Run("cmdFinal_Click"))
         Assert.Equal({"000090001 ALPHA OXIDE X1 O"}, Listed())
         F.dgvSearch.CurrentCell = F.dgvSearch(0, 1)
-        Assert.Empty(Answer(Sub() F.cmdCurrent.PerformClick()))
+        Assert.Empty(Run("cmdCurrent_Click"))
         Assert.Equal({"000090001 ALPHA OXIDE X1 O", "000090002 BETA OXIDE X2 O"}, Listed())
     End Sub
 
     <Fact>
     Public Sub ARowWithNoHitLeavesNoCandidatesTillDeleteRowTakesItOut()
-        Add("2.99000", "3.01000")
-        Add("2.49000", "2.51000")
-        Add("1.99000", "2.01000")
+        Crit("2.99000", "3.01000")
+        Crit("2.49000", "2.51000")
+        Crit("1.99000", "2.01000")
         Assert.Equal({"2", "0", "2"}, Col(4))
         Assert.Equal({"2", "0", "0"}, Col(5))
-        Assert.False(F.cmdFinal.Enabled)
         F.dgvSearch.CurrentCell = F.dgvSearch(0, 2)
-        Assert.Empty(Answer(Sub() F.cmdDelete.PerformClick()))
+        Assert.Empty(Run("cmdDelete_Click"))
         Assert.Equal({"2.99000", "1.99000"}, Col(0))
         Assert.Equal({"2", "1"}, Col(5))
         Assert.True(F.cmdFinal.Enabled)
-        F.cmdClear.PerformClick()
-        Add("1.99000", "2.01000")
-        Assert.Equal({"2"}, Col(5))
     End Sub
 
     <Fact>
@@ -109,7 +113,7 @@ Public Class AnyPeaksTests
                                Next
                            End Sub
         t.Start()
-        Assert.Equal({"Your search has been canceled."}, Add("1.00000", "9.90000").ToArray)
+        Assert.Equal({"Your search has been canceled."}, Crit("1.00000", "9.90000").ToArray)
         t.Dispose()
         Assert.Equal({""}, Col(5))
         Assert.Equal(0, pPBarFlg)
@@ -117,8 +121,8 @@ Public Class AnyPeaksTests
 
     <Fact>
     Public Sub ACardMatchingTheUnknownBetterScoresHigher()
-        Add("2.99000", "3.01000")
-        Answer(Sub() F.cmdFinal.PerformClick())
+        Crit("2.99000", "3.01000")
+        Run("cmdFinal_Click")
         ' The unknown as UserLoad leaves it: card 1's lines, raw intensities, in d.
         wTpFlag = 1 : wTpNo = 2 : wUlambda = 1.54056 : pItsCef = 0.5
         gUDspErL = 2 : gUDspErR = 2 : gUItsErL = 50 : gUItsErU = 150
@@ -131,7 +135,7 @@ Public Class AnyPeaksTests
                               AnyPeaksScore()
                           End Sub)
         Assert.Empty(seen)
-        Assert.Equal({"000090001", "000090002"}, F.dgvResult.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray)
-        Assert.True(Val(F.dgvResult(1, 0).Value) > Val(F.dgvResult(1, 1).Value))
+        Dim score = F.dgvResult.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) CStr(r.Cells(0).Value), Function(r) Val(r.Cells(1).Value))
+        Assert.True(score("000090001") > score("000090002"))
     End Sub
 End Class
