@@ -243,6 +243,7 @@ Friend Class frmDiffractgram
 			If Trim(myTxtPnm(i).Text) <> "" And Val(IIf(Trim(myTxtPer(i).Text) = "", "0", Trim(myTxtPer(i).Text))) > 0 Then
 				wPnm = ""
 				wIndexE = 0
+				pPIDNum = myTxtPnm(i).Text
 				Call CardRad(wPnm, wID, wIG)
 				Call CnvPicode(0, 0, wPnm)
 				Select Case wPnm
@@ -274,8 +275,9 @@ Friend Class frmDiffractgram
 				' Slot 0 is not written here; entries run from 1 to gGraphCnt.
 				ReDim Preserve gGraphPDF(gGraphCnt)
 				ReDim Preserve gGraphPer(gGraphCnt)
-				' The card number is split 2-3-4, e.g. "123456789" gives "12-345-6789".
-				gGraphPDF(gGraphCnt) = Microsoft.VisualBasic.Left(myTxtPnm(gGraphCnt - 1).Text, 2) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 3, 3) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 6, 4) & "   Wavelength:" & wIndexE
+				' The card number is split 2-3-4, e.g. "123456789" gives "12-345-6789", and the
+				' wavelength starts at character 35, as in a card window's title.
+				gGraphPDF(gGraphCnt) = Microsoft.VisualBasic.Left(myTxtPnm(gGraphCnt - 1).Text, 2) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 3, 3) & "-" & Mid(myTxtPnm(gGraphCnt - 1).Text, 6, 4) & Space(12) & "Wavelength:" & wIndexE
 				gGraphPer(gGraphCnt) = Val(Trim(myTxtPer(gGraphCnt - 1).Text)) / 100
 			End If
 		Next 

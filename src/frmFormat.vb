@@ -179,10 +179,10 @@ Friend Class frmFormat
             gSavePath = GetSetting("PDF2plus", "Save Path", "SavePath", "")
         End If
 
-        ' A path containing a dot is taken as a file path and cut at the last backslash. For
+        ' A path containing a dot is taken as a file path and cut at the last separator. For
         ' example, C:\out\cards.txt shows as C:\out.
         If InStr(1, gSavePath, ".") > 0 Then
-            RtxtFormat.Text = Mid(gSavePath, 1, InStrRev(gSavePath, "\") - 1)
+            RtxtFormat.Text = Mid(gSavePath, 1, Math.Max(InStrRev(gSavePath, "\"), InStrRev(gSavePath, "/")) - 1)
         Else
             RtxtFormat.Text = gSavePath
         End If

@@ -75,7 +75,7 @@ Public Class AppFixture
         End Using
     End Sub
 
-    Private Shared Sub LinkAtStartupPath(ByVal name As String)
+    Friend Shared Sub LinkAtStartupPath(ByVal name As String)
         Dim target As String = Application.StartupPath & "/" & name
         If Path.GetFullPath(target) = Path.GetFullPath(TestDir & name) Then Exit Sub
         Process.Start("ln", "-sf """ & TestDir & name & """ """ & target & """").WaitForExit()
