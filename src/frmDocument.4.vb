@@ -400,6 +400,34 @@ Partial Friend Class frmDocument
 
     End Sub
 
+    ' Draws cell idx (0 author's, 1 calculated) of the card: a, b, c, A, C at wY and the angles and
+    ' Z one row below.
+    Private Sub CardCellSet(ByVal wGRP As System.Drawing.Graphics, ByVal idx As Short, ByVal wY As Single, ByVal wFont As System.Drawing.Font, ByVal wSymbol As System.Drawing.Font)
+        Dim s1 As String = "", s2 As String = "", s3 As String = "", s4 As String = "", s5 As String = ""
+        Sub_DrawString(wGRP, "a", 120, wY)
+        Sub_DrawString(wGRP, "b", 1440, wY)
+        Sub_DrawString(wGRP, "c", 2760, wY)
+        Sub_DrawString(wGRP, "A", 4080, wY)
+        Sub_DrawString(wGRP, "C", 5400, wY)
+        Call CardABCAC(idx, s1, s2, s3, s4, s5)
+        Sub_DrawString(wGRP, s1, 360, wY)
+        Sub_DrawString(wGRP, s2, 1680, wY)
+        Sub_DrawString(wGRP, s3, 3000, wY)
+        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s4)), 4440, wY)
+        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s5)), 5760, wY)
+        pFont = wSymbol
+        Sub_DrawString(wGRP, "a", 120, wY + 240)
+        Sub_DrawString(wGRP, "b", 1440, wY + 240)
+        Sub_DrawString(wGRP, "g", 2760, wY + 240)
+        pFont = wFont
+        Sub_DrawString(wGRP, "Z", 4080, wY + 240)
+        Call CardABCZ(idx, s1, s2, s3, s4)
+        Sub_DrawString(wGRP, s1, 360, wY + 240)
+        Sub_DrawString(wGRP, s2, 1680, wY + 240)
+        Sub_DrawString(wGRP, s3, 3000, wY + 240)
+        Sub_DrawString(wGRP, s4, 4440, wY + 240)
+    End Sub
+
     ''' <summary>
     ''' Builds the card pPIDNum in this window from the routines frmOldDoc.CardMakeMainOld and
     ''' CardPrint use: status and title, the seven tabs in CardPrint's order with the quality mark
@@ -532,28 +560,7 @@ Partial Friend Class frmDocument
         Sub_DrawString(wGRP, "Aspect", 4440, 120)
         Call CardSGGet(0, s1, s2)
         Call CardSGSet(wGRP, s1, s2, 2760, 120)
-        Sub_DrawString(wGRP, "a", 120, 360)
-        Sub_DrawString(wGRP, "b", 1440, 360)
-        Sub_DrawString(wGRP, "c", 2760, 360)
-        Sub_DrawString(wGRP, "A", 4080, 360)
-        Sub_DrawString(wGRP, "C", 5400, 360)
-        Call CardABCAC(0, s1, s2, s3, s4, s5)
-        Sub_DrawString(wGRP, s1, 360, 360)
-        Sub_DrawString(wGRP, s2, 1680, 360)
-        Sub_DrawString(wGRP, s3, 3000, 360)
-        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s4)), 4440, 360)
-        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s5)), 5760, 360)
-        pFont = wSymbol
-        Sub_DrawString(wGRP, "a", 120, 600)
-        Sub_DrawString(wGRP, "b", 1440, 600)
-        Sub_DrawString(wGRP, "g", 2760, 600)
-        pFont = wFont
-        Sub_DrawString(wGRP, "Z", 4080, 600)
-        Call CardABCZ(0, s1, s2, s3, s4)
-        Sub_DrawString(wGRP, s1, 360, 600)
-        Sub_DrawString(wGRP, s2, 1680, 600)
-        Sub_DrawString(wGRP, s3, 3000, 600)
-        Sub_DrawString(wGRP, s4, 4440, 600)
+        Call CardCellSet(wGRP, 0, 360, wFont, wSymbol)
         Sub_DrawString(wGRP, "Volume", 120, 840)
         Sub_DrawString(wGRP, "mp", 3240, 840)
         Call CardVolume(0, s1, s2)
@@ -591,28 +598,7 @@ Partial Friend Class frmDocument
         Call CardSGGet(1, s1, s2)
         Call CardSGSet(wGRP, s1, s2, 600, 120)
         Sub_DrawString(wGRP, "Cell Parameters:", 120, 360)
-        Sub_DrawString(wGRP, "a", 120, 600)
-        Sub_DrawString(wGRP, "b", 1440, 600)
-        Sub_DrawString(wGRP, "c", 2760, 600)
-        Sub_DrawString(wGRP, "A", 4080, 600)
-        Sub_DrawString(wGRP, "C", 5400, 600)
-        Call CardABCAC(1, s1, s2, s3, s4, s5)
-        Sub_DrawString(wGRP, s1, 360, 600)
-        Sub_DrawString(wGRP, s2, 1680, 600)
-        Sub_DrawString(wGRP, s3, 3000, 600)
-        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s4)), 4440, 600)
-        Sub_DrawString(wGRP, String.Format("{0:####.####}", Val(s5)), 5760, 600)
-        pFont = wSymbol
-        Sub_DrawString(wGRP, "a", 120, 840)
-        Sub_DrawString(wGRP, "b", 1440, 840)
-        Sub_DrawString(wGRP, "g", 2760, 840)
-        pFont = wFont
-        Sub_DrawString(wGRP, "Z", 4080, 840)
-        Call CardABCZ(1, s1, s2, s3, s4)
-        Sub_DrawString(wGRP, s1, 360, 840)
-        Sub_DrawString(wGRP, s2, 1680, 840)
-        Sub_DrawString(wGRP, s3, 3000, 840)
-        Sub_DrawString(wGRP, s4, 4440, 840)
+        Call CardCellSet(wGRP, 1, 600, wFont, wSymbol)
         Sub_DrawString(wGRP, "Volume", 120, 1080)
         Sub_DrawString(wGRP, "Molecular Weight", 2280, 1080)
         Call CardVolume(1, s1, s2)
