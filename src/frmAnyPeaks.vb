@@ -863,6 +863,8 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         dgvSearch.Width = dgvSearch.Columns(0).Width * 6 + 3
 
         dgvSearch.ReadOnly = True
+        ' Mono keeps no values in a new row: the last row is a real row, and Add inserts before it.
+        dgvSearch.AllowUserToAddRows = False
         dgvSearch.AllowUserToResizeRows = False
         dgvSearch.AllowUserToResizeColumns = False
         dgvSearch.Rows(0).DefaultCellStyle.BackColor = dgvSearch.RowHeadersDefaultCellStyle.BackColor
@@ -874,6 +876,7 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         dgvSearch.Columns(6).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
         dgvSearch.Rows.Clear()
+        dgvSearch.Rows.Add()
         Me.ActiveControl = txtd0
 
     End Sub
@@ -996,7 +999,7 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         End If
 
         '--- 行追加
-        dgvSearch.Rows.Add()
+        dgvSearch.Rows.Insert(dgvSearch.Rows.Count - 1, 1)
         wRow = dgvSearch.Rows.Count - 1
         '--- 前行コピー
 
@@ -1333,6 +1336,7 @@ ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles txtI1.PreviewKe
 
     Private Sub sub_dgvClear()
         dgvSearch.Rows.Clear()
+        dgvSearch.Rows.Add()
         dgvResult.DataSource = Nothing
         cmdClear.Enabled = False
         cmdDelete.Enabled = False

@@ -1965,6 +1965,8 @@ Module mdlSearch1
                     pPBarFlg = 1
                     MsgBox(vbCrLf & Space(22) & "No  Matching  !" & Space(22) & vbCrLf)
                 Else
+                    ' Mono's binding holds the first row in an edit: end it so the sort sees its score.
+                    .BindingContext(.DataSource).EndCurrentEdit()
                     .Sort(.Columns(1), System.ComponentModel.ListSortDirection.Descending)
 
                     ' Rows past D1Index + 1 are removed from the bottom after the sort.

@@ -46,8 +46,6 @@ Public Class AnyPeaksTests
         End Using
         F = Global.PDF2plus.My.MyProject.Forms.frmAnyPeaks
         F.Show()
-        F.dgvSearch.AllowUserToAddRows = False
-        F.dgvSearch.Rows.Add()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -58,15 +56,9 @@ Public Class AnyPeaksTests
         Next
     End Sub
 
-    ' Rows as Add leaves them (captions in row 0, newest last), all real: Mono keeps no values in a DataGridView's new row.
-    Private Function Crit(ByVal d0 As String, ByVal d1 As String) As List(Of String)
-        F.dgvSearch.CurrentCell = F.dgvSearch(0, F.dgvSearch.Rows.Add(d0, d1, "1", "100", "", "", ""))
-        Return Run("sub_GetHitNumbers")
-    End Function
-
-    Private Function Run(ByVal name As String) As List(Of String)
-        Dim m = GetType(frmAnyPeaks).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Return Answer(Sub() m.Invoke(F, If(m.GetParameters.Length = 0, Nothing, {Nothing, EventArgs.Empty})))
+    Private Function Add(ByVal d0 As String, ByVal d1 As String) As List(Of String)
+        F.txtd0.Text = d0 : F.txtd1.Text = d1 : F.txtI0.Text = "1" : F.txtI1.Text = "100"
+        Return Answer(Sub() F.cmdAdd.PerformClick())
     End Function
 
     Private Function Listed() As String()
@@ -79,29 +71,33 @@ Public Class AnyPeaksTests
 
     <Fact>
     Public Sub TwoRowsAndedListTheCardsWithALineInBoth()
-        Assert.Empty(Crit("2.99000", "3.01000"))
-        Assert.Empty(Crit("1.99000", "2.01000"))
+        Assert.Empty(Add("2.99000", "3.01000"))
+        Assert.Empty(Add("1.99000", "2.01000"))
         Assert.Equal({"2", "2"}, Col(4))
         Assert.Equal({"2", "1"}, Col(5))
-        Assert.Empty(Run("cmdFinal_Click"))
+        Assert.Empty(Answer(Sub() F.cmdFinal.PerformClick()))
         Assert.Equal({"000090001 ALPHA OXIDE X1 O"}, Listed())
         F.dgvSearch.CurrentCell = F.dgvSearch(0, 1)
-        Assert.Empty(Run("cmdCurrent_Click"))
+        Assert.Empty(Answer(Sub() F.cmdCurrent.PerformClick()))
         Assert.Equal({"000090001 ALPHA OXIDE X1 O", "000090002 BETA OXIDE X2 O"}, Listed())
     End Sub
 
     <Fact>
     Public Sub ARowWithNoHitLeavesNoCandidatesTillDeleteRowTakesItOut()
-        Crit("2.99000", "3.01000")
-        Crit("2.49000", "2.51000")
-        Crit("1.99000", "2.01000")
+        Add("2.99000", "3.01000")
+        Add("2.49000", "2.51000")
+        Add("1.99000", "2.01000")
         Assert.Equal({"2", "0", "2"}, Col(4))
         Assert.Equal({"2", "0", "0"}, Col(5))
+        Assert.False(F.cmdFinal.Enabled)
         F.dgvSearch.CurrentCell = F.dgvSearch(0, 2)
-        Assert.Empty(Run("cmdDelete_Click"))
+        Assert.Empty(Answer(Sub() F.cmdDelete.PerformClick()))
         Assert.Equal({"2.99000", "1.99000"}, Col(0))
         Assert.Equal({"2", "1"}, Col(5))
         Assert.True(F.cmdFinal.Enabled)
+        F.cmdClear.PerformClick()
+        Add("1.99000", "2.01000")
+        Assert.Equal({"2"}, Col(5))
     End Sub
 
     <Fact>
@@ -113,16 +109,17 @@ Public Class AnyPeaksTests
                                Next
                            End Sub
         t.Start()
-        Assert.Equal({"Your search has been canceled."}, Crit("1.00000", "9.90000").ToArray)
+        Assert.Equal({"Your search has been canceled."}, Add("1.00000", "9.90000").ToArray)
         t.Dispose()
         Assert.Equal({""}, Col(5))
         Assert.Equal(0, pPBarFlg)
     End Sub
 
     <Fact>
-    Public Sub ACardMatchingTheUnknownBetterScoresHigher()
-        Crit("2.99000", "3.01000")
-        Run("cmdFinal_Click")
+    Public Sub CompareListsTheBestMatchOfTheUnknownFirst()
+        Add("1.99000", "3.01000")
+        Answer(Sub() F.cmdFinal.PerformClick())
+        Assert.Equal(3, F.dgvResult.RowCount)
         ' The unknown as UserLoad leaves it: card 1's lines, raw intensities, in d.
         wTpFlag = 1 : wTpNo = 2 : wUlambda = 1.54056 : pItsCef = 0.5
         gUDspErL = 2 : gUDspErR = 2 : gUItsErL = 50 : gUItsErU = 150
@@ -135,7 +132,8 @@ Public Class AnyPeaksTests
                               AnyPeaksScore()
                           End Sub)
         Assert.Empty(seen)
-        Dim score = F.dgvResult.Rows.Cast(Of DataGridViewRow).ToDictionary(Function(r) CStr(r.Cells(0).Value), Function(r) Val(r.Cells(1).Value))
-        Assert.True(score("000090001") > score("000090002"))
+        Dim score = F.dgvResult.Rows.Cast(Of DataGridViewRow).Select(Function(r) Val(r.Cells(1).Value)).ToArray
+        Assert.Equal("000090001", CStr(F.dgvResult(0, 0).Value))
+        Assert.Equal(score.OrderByDescending(Function(v) v).ToArray, score)
     End Sub
 End Class
