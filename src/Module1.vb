@@ -31,7 +31,8 @@ Partial Module Module1
 	Public pFont As New Font("Microsoft Sans Serif", 9)
 	Public pBrush As New SolidBrush(Color.Black)
 
-    Public Declare Function FindWindowA Lib "USER32" (ByVal cnm As String, ByVal cap As String) As Integer
+    ' Mono can't pass Nothing as a Declare's ByVal String; as LPStr it can.
+    Public Declare Function FindWindowA Lib "USER32" (<MarshalAs(UnmanagedType.LPStr)> ByVal cnm As String, <MarshalAs(UnmanagedType.LPStr)> ByVal cap As String) As Integer
     Public Declare Function FindWindowW Lib "USER32" (ByVal cnm As String, ByVal cap As String) As Integer
     Public Declare Function FindWindowExA Lib "USER32" (ByVal hpar As Integer, ByVal hchi As Integer, ByVal cnm As String, ByVal cap As String) As Integer
     Public Declare Function FindWindowExW Lib "USER32" (ByVal hpar As Integer, ByVal hchi As Integer, ByVal cnm As String, ByVal cap As String) As Integer

@@ -1,9 +1,10 @@
 /*
  * Stand-in for the few USER32 and gdi32 calls that the program makes on paths that run on
- * Linux (Module2.Main's screen metrics, frmMenu's SetWindowPos, frmResult's GetAsyncKeyState).
+ * Linux (Module2.Main's screen metrics, frmMenu's SetWindowPos, frmResult's GetAsyncKeyState,
+ * frmMain's FindWindowA on close).
  * Built with gcc when the build is not on Windows and mapped by dllmap in App.config.
  * It does no Windows work: it answers plainly for a screen of the Xvfb size (1280 x 1024
- * pixels at 96 dpi) and reports success.
+ * pixels at 96 dpi), reports success and finds no window of another program.
  */
 #define SCREEN_W 1280
 #define SCREEN_H 1024
@@ -30,3 +31,5 @@ int GetDeviceCaps(int hDc, int nIndex)
 int SetWindowPos(int hWnd, int hWndInsertAfter, int x, int y, int cx, int cy, int wFlags) { return 1; }
 
 short GetAsyncKeyState(int vKey) { return 0; }
+
+int FindWindowA(const char *lpClassName, const char *lpWindowName) { return 0; }
