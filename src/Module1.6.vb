@@ -318,7 +318,7 @@ Partial Module Module1
                         If p_Product_Name = "PLU" Or p_Product_Name = "MIN" Then
                             mystr = "XSearch"
                         Else
-                            p_CmdMenu(3).Enabled = False
+                            p_CmdMenu(2).Enabled = False
                             mystr = "PDF2plusX"
                         End If
                         If swM Then MsgBox(mystr & " supports to open up to 10 cards.", vbOKOnly, mystr)
@@ -365,7 +365,7 @@ Partial Module Module1
         ' Nine cards were already open, so this one is the tenth and reaches the same ten-card
         ' limit as above.
         If dc > 8 Then
-            p_CmdMenu(3).Enabled = False
+            p_CmdMenu(2).Enabled = False
         End If
 
         UpdateFileMenu("PDF Number: " & Left(PdfNo, 2) & "-" & Mid(PdfNo, 3, 3) & "-" & Mid(PdfNo, 6, 4))

@@ -331,7 +331,7 @@ Module Module2
         If Val(pMargin) > 1417.5 Then
             pMargin = 1417.5
         End If
-        txtConfig(3) = "#Margin = " & pMargin
+        txtConfig(3) = "#Margin = " & txtConfig(3)
         'XSearch
         If UCase(Right(Dir(pFilDirA & "XSearch\XSearch.EXE"), 11)) = "XSEARCH.EXE" Then
             pXSearchFlg = True

@@ -393,12 +393,12 @@ err_mnuCPCurrent_Click:
     Private Sub mnuSearchDlg_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
         If AnyFormsLeft("Results:", 8) = -1 Then
-            If p_CmdMenu(2).Enabled = False Then
-                p_CmdMenu(2).Enabled = True
+            If p_CmdMenu(1).Enabled = False Then
+                p_CmdMenu(1).Enabled = True
             End If
         Else
-            If p_CmdMenu(2).Enabled = True Then
-                p_CmdMenu(2).Enabled = False
+            If p_CmdMenu(1).Enabled = True Then
+                p_CmdMenu(1).Enabled = False
             End If
         End If
 

@@ -811,9 +811,9 @@ Main_LoadU_Error:
                     gSPrint(1).gSPPdf = Trim(Mid(Application.OpenForms.Item(x).Text, 13))
                     ctrls2 = Application.OpenForms.Item(x).Controls.Find("lblDsp", True)
                     If ctrls2.Length > 0 Then
-                        gSPrint(gSPCnt).gSPLbl = CType(ctrls2(0), Label).Text
+                        gSPrint(1).gSPLbl = CType(ctrls2(0), Label).Text
                     Else
-                        gSPrint(gSPCnt).gSPLbl = ""
+                        gSPrint(1).gSPLbl = ""
                     End If
                     gSPIdx = 1
                     ' The scale is 1000 / (6 × dpi); at 600 dpi that is about 0.278. Below 167 dpi
@@ -880,12 +880,12 @@ sub_CardPrint_Error:
         Dim chkn As Short = 8
         If AnyFormsLeft(chk, chkn) = True Then
             ' The results entry is enabled only while a "Results:" form is open.
-            If p_CmdMenu(2).Enabled = False Then
-                p_CmdMenu(2).Enabled = True
+            If p_CmdMenu(1).Enabled = False Then
+                p_CmdMenu(1).Enabled = True
             End If
         Else
-            If p_CmdMenu(2).Enabled = True Then
-                p_CmdMenu(2).Enabled = False
+            If p_CmdMenu(1).Enabled = True Then
+                p_CmdMenu(1).Enabled = False
             End If
         End If
         chk = "000000000"

@@ -204,7 +204,7 @@ Friend Class frmResult
                 wk0CM.ExecuteNonQuery()
             End If
             '
-            If pbNoRSet < 1 Then p_CmdMenu(2).Enabled = False Else p_CmdMenu(2).Enabled = True
+            If pbNoRSet < 1 Then p_CmdMenu(1).Enabled = False Else p_CmdMenu(1).Enabled = True
 
             txtRslt.Visible = False
             cmdRsltPrint.Enabled = False
@@ -1062,8 +1062,8 @@ Linkerr:
             wk0CM.ExecuteNonQuery()
         End If
 
-        ' The command at p_CmdMenu(2) is available only while the result has rows.
-        If pbNoRSet < 1 Then p_CmdMenu(2).Enabled = False Else p_CmdMenu(2).Enabled = True
+        ' The command at p_CmdMenu(1) is available only while the result has rows.
+        If pbNoRSet < 1 Then p_CmdMenu(1).Enabled = False Else p_CmdMenu(1).Enabled = True
 
         txtRslt.Visible = False
         cmdRsltPrint.Enabled = False

@@ -531,7 +531,7 @@ Public Class frmStat
             If myColNum >= 0 And myRowNum >= 0 And my3rdNum >= 0 Then
 
                 lblCount1.Text = myElementTBL1(myColNum)
-                lblCount2.Text = myElementTBL2(myRowNum, myColNum)
+                lblCount2.Text = myElementTBL2(myColNum, myRowNum)
                 lblCount3.Text = myElementTBL3(myRowNum, myColNum, my3rdNum)
 
                 lblAtom1.Text = myNameArray(myColNum)
@@ -550,7 +550,7 @@ Public Class frmStat
             ElseIf myColNum >= 0 And myRowNum >= 0 Then
 
                 lblCount1.Text = myElementTBL1(myColNum)
-                lblCount2.Text = myElementTBL2(myRowNum, myColNum)
+                lblCount2.Text = myElementTBL2(myColNum, myRowNum)
                 lblCount3.Text = ""
 
                 lblAtom1.Text = myNameArray(myColNum)

@@ -358,8 +358,8 @@ Partial Friend Class frmUser
         ' Only the first 20 characters of the title are offered as the file name.
         wFilNam0 = VB.Left(myTxtUTitle(0).Text, 20)
         wFilNam = GetFileName(wFilNam0, 1)
-        ' An empty name means nothing is written.
-        If wFilNam = "" Then Exit Sub
+        ' An empty name or "Cancel" means nothing is written.
+        If wFilNam = "" Or wFilNam = "Cancel" Then Exit Sub
         fn = FreeFile()
         FileOpen(fn, wFilNam, OpenMode.Output)
         UserUpdate()

@@ -29,7 +29,8 @@ Public Class PdfNumberTests
             Next
             Dim seen10 = Answer(Sub() Assert.Equal(1S, PdfSeek("000010002", 1, 1)))
             Assert.Equal({"PDF2plusX supports to open up to 10 cards."}, seen10.ToArray)
-            Assert.False(p_CmdMenu(3).Enabled)
+            Assert.False(menu.cmdMenu02.Enabled)
+            Assert.True(menu.cmdMenu03.Enabled)
         Finally
             cards.ForEach(Sub(f) f.Close())
             menu.Close()

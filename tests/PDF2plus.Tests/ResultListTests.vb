@@ -24,7 +24,7 @@ Public Class ResultListTests
         DropTables()
         AppFixture.Sql(pCn, "SELECT RN, PDF, QMK INTO NewTableDef FROM PDF2LIST WHERE RN BETWEEN 700 AND 799")
         ' What frmMenu_Load sets when the search started from the menu.
-        If p_CmdMenu Is Nothing Then ReDim p_CmdMenu(12) : p_CmdMenu(2) = New Button
+        If p_CmdMenu Is Nothing Then ReDim p_CmdMenu(12) : p_CmdMenu(1) = New Button
         gSQL = "(Test)" : pbNoShow = 0 : pbNoData = 0
         f = New frmResult
         Assert.Empty(Answer(Sub() f.Show()))
@@ -51,7 +51,17 @@ Public Class ResultListTests
 
     <Fact>
     Public Sub ResultSetOpensWithItsCardsAndStrongLines()
-        Open()
+        ' Search with no result list open shows the menu with Results off; the list turns it on.
+        Dim menu = PDF2plus.My.MyProject.Forms.frmMenu
+        menu.Show()
+        Try
+            PDF2plus.My.MyProject.Forms.frmMain.mnuSearchDlg_Click(Nothing, EventArgs.Empty)
+            Assert.Equal({False, True}, {menu.cmdMenu01.Enabled, menu.cmdMenu02.Enabled})
+            Open()
+            Assert.True(menu.cmdMenu01.Enabled)
+        Finally
+            menu.Close()
+        End Try
         Assert.True(f.dgv1.Visible)
         Assert.Equal("Results: (Test)", f.Text)
         Assert.Equal({"000070001", "000070002", "000070003"}, Column(0))

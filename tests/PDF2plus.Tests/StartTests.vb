@@ -4,6 +4,8 @@ Public Class StartTests
     Public Sub MainReadsTheSettingsFile()
         Assert.Equal(1.5406F, pUDefWlength)
         Assert.Equal(567.0, CDbl(pMargin), 3)
+        ' The line that "New Default" writes back keeps millimetres.
+        Assert.Equal("#Margin = 10", txtConfig(3))
     End Sub
 
     <Fact>

@@ -151,6 +151,10 @@ Public Class ToolsTests
         Raise(f, "pic1_MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 12, 7, 0))
         Raise(f, "pic2_MouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 2, 0))
         Assert.Equal({"H", "4"}, {Trim(f.lblAtom3.Text), f.lblCount3.Text})
+        ' The same pair picked from the lists.
+        f.cmbCol.SelectedItem = "  Li" : f.cmbRow.SelectedItem = "  He"
+        Raise(f, "cmbCol_SelectionChangeCommitted", EventArgs.Empty)
+        Assert.Equal({"Li", "He", "7"}, {Trim(f.lblAtom1.Text), Trim(f.lblAtom2.Text), f.lblCount2.Text})
         f.Close()
     End Sub
 End Class
