@@ -536,11 +536,6 @@ Partial Friend Class frmOptions
             .ColumnHeadersVisible = False
             .RowHeadersVisible = False
             .BackgroundColor = System.Drawing.Color.White
-            ' The last row is painted like the background and shrunk to zero height so it does not
-            ' show. With no rows nDI is -1, and the indexer raises into Err_Handle.
-            nDI = .Rows.Count - 1
-            .Rows(nDI).DefaultCellStyle.BackColor = .BackgroundColor
-            .Rows(nDI).Height = 0
             .Visible = False
         End With
         Exit Sub
@@ -556,8 +551,7 @@ Err_Handle:
     Private Sub sub_DataGridViewFilter_CName()
         Dim mystr As String = ""
         Dim S As String = ""
-        Dim nDI As Integer
-        ' This local hides the cached myBDS field. It wraps whatever the grid is bound to.
+        ' This local hides the cached myBDS field. It is the one the grid is bound to.
         Dim myBDS As BindingSource
         '''
         On Error GoTo Err_Handle
@@ -565,8 +559,8 @@ Err_Handle:
         With Me.dgvCName
             ' The first filter call loads the grid.
             If IsNothing(.DataSource) Then Call sub_SetDTBLToDGrid_Cname()
-            myBDS = New BindingSource
-            myBDS.DataSource = .DataSource
+            ' Mono needs the filter set on the grid's own BindingSource: a wrapping one drops it.
+            myBDS = .DataSource
             '''---- 設定篩選字串 Name ----
             '''
             If txtCName.Text = "" Then
@@ -585,18 +579,15 @@ Err_Handle:
             End If
 
             myBDS.Filter = myFilter & mystr
-            ' The grid stays hidden for empty text or fewer than two rows.
-            If (.RowCount < 2) Or txtCName.Text = "" Then
+            ' The grid stays hidden for empty text or no rows.
+            If (.RowCount < 1) Or txtCName.Text = "" Then
                 .Visible = False
             Else
                 .Visible = True
             End If
-            nDI = .Rows.Count - 1
-            .Rows(nDI).DefaultCellStyle.BackColor = .BackgroundColor
-            .Rows(nDI).Height = 0
             .Columns(0).Visible = False : .Columns(0).Width = txtCName.Width
             .Columns(1).Visible = True : .Columns(1).Width = txtCName.Width
-            lblCNTC.Text = .DataSource.Count - 1
+            lblCNTC.Text = .DataSource.Count
         End With
         Exit Sub
 Err_Handle:
@@ -620,7 +611,6 @@ Err_Handle:
     ''' Same as the name loader, with one list cached in myBDS(4) from PDFS23.FL.
     ''' </summary>
     Private Sub sub_SetDTBLToDGrid_CFormula()
-        Dim nIdx As Integer
         Dim myConn As New OleDb.OleDbConnection
         Dim mycmd As OleDb.OleDbCommand = myCon.CreateCommand()
         Dim myDa As New OleDb.OleDbDataAdapter(mycmd)
@@ -655,9 +645,6 @@ Err_Handle:
             .ColumnHeadersVisible = False
             .RowHeadersVisible = False
             .BackgroundColor = System.Drawing.Color.White
-            nIdx = .Rows.Count - 1
-            .Rows(nIdx).DefaultCellStyle.BackColor = .BackgroundColor
-            .Rows(nIdx).Height = 0
             .Visible = False
         End With
         Exit Sub

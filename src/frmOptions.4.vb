@@ -20,7 +20,6 @@ Partial Friend Class frmOptions
         Dim sqlFilter As String
         Dim sqlFilter_max As String
         Dim varVal As String
-        Dim varCurROW As Integer
 
         varaa = ""
         sqlFilter = ""
@@ -33,12 +32,12 @@ Partial Friend Class frmOptions
 
         With dgvCFormula
 
-            ' The grid is loaded on first use, so the BindingSource below always wraps the same
-            ' data source the grid shows.
+            ' The grid is loaded on first use, so the BindingSource below is always the one the
+            ' grid shows.
             If IsNothing(.DataSource) Then sub_SetDTBLToDGrid_CFormula()
 
-            bs = New BindingSource
-            bs.DataSource = .DataSource
+            ' Mono needs the filter set on the grid's own BindingSource: a wrapping one drops it.
+            bs = .DataSource
 
             '-----------------------------------------------
             '  Filter処理
@@ -74,7 +73,7 @@ Partial Friend Class frmOptions
             'グリッド（dgvCFormula)の表示調整
             '--------------------------------------------------------------------------------------------------
 
-            If .RowCount < 2 Or txtCFormula.Text = "" Then
+            If .RowCount < 1 Or txtCFormula.Text = "" Then
                 .Visible = False
             Else
                 .Visible = True
@@ -82,17 +81,6 @@ Partial Friend Class frmOptions
 
 
             '------------------------------------------------------------------------------------------------------------
-
-            '-------------------------------------------------------
-            'グリッドの最終行を制御するコード（高さ０）
-            '   最終行は追加行のため
-            '-------------------------------------------------------
-            varCurROW = .Rows.Count - 1
-            ' The add-new row is always the last row. Painting it in the background colour and
-            ' setting its height to 0 keeps it from showing as an empty suggestion.
-            .Rows(varCurROW).DefaultCellStyle.BackColor = .BackgroundColor
-
-            .Rows(varCurROW).Height = 0
 
             ' Column 0 stays hidden and column 1 carries the visible text. Both columns are sized
             ' to the text box width so the list lines up under it.
@@ -107,7 +95,7 @@ Partial Friend Class frmOptions
             '件数ラベル
             '-------------------------------------------------------
 
-            lblCNTF.Text = .DataSource.Count - 1
+            lblCNTF.Text = .DataSource.Count
 
         End With
         Exit Sub

@@ -120,6 +120,36 @@ Public Class CriteriaSearchTests
     End Sub
 
     <Fact>
+    Public Sub TypingNarrowsTheLookupGridsToEveryMatchingRowWithItsCount()
+        menu.cmdMenu04.PerformClick()
+        f.txtCName.Text = "O"
+        Assert.Equal({"OXIDEZINC", "OXIDEZINCHYDRATE", "SULFIDEZINC"}, Shown(f.dgvCName))
+        Assert.Equal("3", f.lblCNTC.Text)
+        AppFixture.Sql(pCn, "INSERT INTO PDFS23 (RN, FL) VALUES (?, ?), (?, ?), (?, ?)", 600, "Zn O", 601, "Al2 O3", 602, "Zn S")
+        OnTab(8)
+        f.txtCFormula.Text = "Zn P"
+        Assert.Equal({"Zn S"}, Shown(f.dgvCFormula))
+        Assert.Equal("1", f.lblCNTF.Text)
+    End Sub
+
+    ''' <summary>The values a lookup grid shows in full rows, sorted.</summary>
+    Private Function Shown(ByVal g As DataGridView) As String()
+        Return g.Rows.Cast(Of DataGridViewRow).Where(Function(r) g.Visible And r.Height = g.RowTemplate.Height).Select(Function(r) CStr(r.Cells(1).Value)).OrderBy(Function(v) v).ToArray
+    End Function
+
+    <Fact>
+    Public Sub SymbolTypedInLowerCaseFindsItsCards()
+        For k As Integer = 4 To 5
+            AppFixture.AddCard(600 + k, "00006000" & (k + 1), "Titanium Oxide", "", "T", "*", {3.52}, {100})
+            AppFixture.Sql(pCn, "INSERT INTO PDFS06 (RN, CE) VALUES (?, ?)", 600 + k, "Ti")
+        Next
+        menu.cmdMenu05.PerformClick()
+        f.txtElements.Text = "ti"
+        Assert.Empty(Answer(Sub() Click("cmdElementsOK_Click")))
+        Assert.Equal({"Total counts of hit results = 2. Continue to process?", "000060005", "000060006"}, RunAll())
+    End Sub
+
+    <Fact>
     Public Sub TwoThetaIsSearchedAsDAtTheChosenWavelength()
         menu.cmdMenu06.PerformClick()
         f.optSpacings1.Checked = True
