@@ -4,11 +4,7 @@ Public Class frmManual
     ''' Shows the manual, Manual.txt in the application folder.
     ''' </summary>
     Private Sub frmManual_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If My.Computer.FileSystem.FileExists(pFilDirA & "Manual.txt") Then
-            txtManual.Text = My.Computer.FileSystem.ReadAllText(pFilDirA & "Manual.txt")
-        Else
-            txtManual.Text = "Manual.txt not found in " & pFilDirA
-        End If
+        txtManual.Text = My.Computer.FileSystem.ReadAllText(pFilDirA & "Manual.txt")
         txtManual.Select(0, 0)
     End Sub
 End Class

@@ -11,8 +11,6 @@
 
 int GetDC(int hWnd) { return 1; }
 
-int ReleaseDC(int hWnd, int hDc) { return 1; }
-
 int GetDeviceCaps(int hDc, int nIndex)
 {
     switch (nIndex) {
@@ -20,9 +18,6 @@ int GetDeviceCaps(int hDc, int nIndex)
     case 6: return (int)(SCREEN_H * 25.4 / DPI + 0.5);  /* VERTSIZE, mm */
     case 8: return SCREEN_W;                            /* HORZRES */
     case 10: return SCREEN_H;                           /* VERTRES */
-    case 12: return 24;                                 /* BITSPIXEL */
-    case 14: return 1;                                  /* PLANES */
-    case 88: case 90: return DPI;                       /* LOGPIXELSX, LOGPIXELSY */
     }
     return 0;
 }

@@ -138,7 +138,8 @@ Public Class AppFixture
     Private Shared Function GetTables(ByVal cn As Object) As List(Of String)
         Dim c As Object = If(TypeOf cn Is OdbcConnection, CObj(New OdbcCommand()), cn.CreateCommand())
         c.Connection = cn
-        c.CommandText = "SELECT name FROM sqlite_master WHERE type = 'table'"
+        c.CommandText = "SELECT name FROM sqlite_master WHERE type = ?"
+        c.Parameters.AddWithValue("?", "table")
         Dim names As New List(Of String)
         Dim rd As Object = c.ExecuteReader
         Do While rd.Read

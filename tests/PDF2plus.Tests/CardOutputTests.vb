@@ -88,6 +88,43 @@ Public Class CardOutputTests
     End Sub
 
     <Fact>
+    Public Sub BookFormShowsTheCardsReferenceAndLines()
+        AppFixture.Sql(aCn, "INSERT INTO tbl_LitRef_Primary_Reference (ProductID, Author, Year) VALUES (?, ?, ?)", Mono, "Brown, A.", "2001")
+        Dim f As frmOldDoc = PDF2plus.My.MyProject.Forms.frmOldDoc
+        Try
+            f.Show()
+            f.Refresh()
+            Assert.Equal("PDF Number: 00-012-1200" & Space(12) & "Wavelength:1.5406", f.Text)
+            Assert.StartsWith("Brown, A.", f.lblCardRef1.Text)
+            Dim img As Bitmap = f.picCard2.Image
+            Assert.NotEmpty(From x In Enumerable.Range(0, img.Width), y In Enumerable.Range(0, img.Height) Where img.GetPixel(x, y).ToArgb <> f.picCard2.BackColor.ToArgb)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SelectPrintListsTheOpenCardsAndRefusesAnEmptyChoice()
+        Dim cards = {Mono, Cubic}.Select(Function(p) New Form With {.Text = "PDF Number: 00-012-" & Right(p, 4) & "          Wavelength:1.5406"}).ToList
+        cards.ForEach(Sub(c) c.Show())
+        Dim f As frmSelectPrint = PDF2plus.My.MyProject.Forms.frmSelectPrint
+        Try
+            ' Its load stops where it ticks frmMain's active card window: frmMain shows only past the
+            ' licence check, so here it has none and the form stays hidden. OK is called as its click.
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal({"00-012-1200", "00-012-1201"}, f.lstSelectPrint.Items.Cast(Of String).ToArray)
+            Assert.Equal({"00-012-1200          Wavelength:1.5406", ""}, {gSPrint(1).gSPPdf, gSPrint(2).gSPLbl})
+            Dim ok = Sub() GetType(frmSelectPrint).GetMethod("cmdSPrintOK_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            Assert.Equal({"Select PDF Number to Print the card."}, Answer(ok).ToArray)
+            Assert.Equal(2, gSPCnt)
+        Finally
+            f.Close()
+            cards.ForEach(Sub(c) c.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CrystalDrawingTakesTheAnglesOfTheCellSystem()
         For Each c In {New With {.Pdf = Cubic, .Beta = 90.0}, New With {.Pdf = Mono, .Beta = 118.43}}
             pPIDNum = c.Pdf

@@ -1,5 +1,5 @@
 ''' <summary>
-''' What the card window (issue 11) rests on: CardPatternMake's peak list and the Card… routines that
+''' What the card window rests on: CardPatternMake's peak list and the Card… routines that
 ''' fill its seven tabs, for a card of this class's own with a row in every card table they read.
 ''' </summary>
 <Collection("App")>

@@ -20,10 +20,10 @@ Public Class CriteriaSearchTests
             AppFixture.Sql(pCn, "INSERT INTO PDFS03 (RN, IC) VALUES (?, ?)", 600 + k, cards(k)(1))
             AppFixture.Sql(pCn, "INSERT INTO PDFS06 (RN, CE) VALUES (?, ?), (?, ?)", 600 + k, cards(k)(2), 600 + k, cards(k)(3))
         Next
-        AppFixture.Sql(pCn, "INSERT INTO PDFS07 (RN, FN, [IS]) VALUES (600, 2.476, 1)")
-        AppFixture.Sql(pCn, "INSERT INTO PDFS14 (RN, JY) VALUES (600, 1990)")
-        AppFixture.Sql(pCn, "INSERT INTO PDFS21 (RN, SG) VALUES (602, 2)")
-        AppFixture.Sql(pCn, "INSERT INTO PDFS22 VALUES (1, 'P1', 'Triclinic'), (2, 'P-1', 'Triclinic'), (3, 'P2', 'Monoclinic')")
+        AppFixture.Sql(pCn, "INSERT INTO PDFS07 (RN, FN, [IS]) VALUES (?, ?, ?)", 600, 2.476, 1)
+        AppFixture.Sql(pCn, "INSERT INTO PDFS14 (RN, JY) VALUES (?, ?)", 600, 1990)
+        AppFixture.Sql(pCn, "INSERT INTO PDFS21 (RN, SG) VALUES (?, ?)", 602, 2)
+        AppFixture.Sql(pCn, "INSERT INTO PDFS22 VALUES (?, ?, ?), (?, ?, ?), (?, ?, ?)", 1, "P1", "Triclinic", 2, "P-1", "Triclinic", 3, "P2", "Monoclinic")
         pMaxRecord = 699
         menu.Show()
     End Sub
@@ -35,7 +35,7 @@ Public Class CriteriaSearchTests
         PDF2plus.My.MyProject.Forms.frmMain.MainTimer0.Enabled = False
         pMaxRecord = keepMax
         mySrchBool = 0
-        AppFixture.Sql(pCn, "DELETE FROM PDFS22 WHERE SGNUMBER IN (1, 2, 3)")
+        AppFixture.Sql(pCn, "DELETE FROM PDFS22 WHERE SGNUMBER IN (?, ?, ?)", 1, 2, 3)
         AppFixture.RemoveCards(600, 699, "00006")
     End Sub
 

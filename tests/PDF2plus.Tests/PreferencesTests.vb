@@ -11,7 +11,7 @@ Public Class PreferencesTests
         For rn As Integer = 1000 To 1002
             AppFixture.AddCard(rn, "00010" & rn, "Card " & rn, "Na Cl", "C", "*", {2.821}, {100})
         Next
-        AppFixture.Sql(pCn, "INSERT INTO PDFS02 (RN, SF) VALUES (1000, 'ICD'), (1001, 'ICD'), (1001, 'FIZ'), (1002, 'FIZ')")
+        AppFixture.Sql(pCn, "INSERT INTO PDFS02 (RN, SF) VALUES (?, ?), (?, ?), (?, ?), (?, ?)", 1000, "ICD", 1001, "ICD", 1001, "FIZ", 1002, "FIZ")
         ' An index holds RN 1 to pMaxRecord.
         pMaxRecord = 1002
     End Sub

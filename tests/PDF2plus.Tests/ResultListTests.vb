@@ -22,7 +22,7 @@ Public Class ResultListTests
     ''' <summary>Makes NewTableDef of this class's rows, as a search leaves it, and opens the list.</summary>
     Private Sub Open()
         DropTables()
-        AppFixture.Sql(pCn, "SELECT RN, PDF, QMK INTO NewTableDef FROM PDF2LIST WHERE RN BETWEEN 700 AND 799")
+        AppFixture.Sql(pCn, "SELECT RN, PDF, QMK INTO NewTableDef FROM PDF2LIST WHERE RN BETWEEN ? AND ?", 700, 799)
         ' What frmMenu_Load sets when the search started from the menu.
         If p_CmdMenu Is Nothing Then ReDim p_CmdMenu(12) : p_CmdMenu(2) = New Button
         gSQL = "(Test)" : pbNoShow = 0 : pbNoData = 0

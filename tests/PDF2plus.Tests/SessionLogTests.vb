@@ -18,10 +18,10 @@ Public Class SessionLogTests
 
     <Fact>
     Public Sub LogInAddsARowWhoseEndTheTimerKeeps()
-        LogIn("h8 user")
+        LogIn("Lab User")
         Dim r = Rows()
         Assert.Equal(2, r.Count)
-        Assert.Equal("h8 user", r(1)(1))
+        Assert.Equal("Lab User", r(1)(1))
         Assert.Equal(Today, CDate(Trim(r(1)(0))))
         AppFixture.Sql(uCn, "UPDATE USERPDF SET Uend = ?", "00:00:00")
         CallMain("MainTimer0_Tick", Nothing, EventArgs.Empty)

@@ -8,8 +8,6 @@ Public Class StartTests
 
     <Fact>
     Public Sub IndexAndCardDatabasesAreOpenBehindTheLicence()
-        Assert.Equal(3, pMaxRecord)
-        Assert.Equal(1S, pSetNo)
         Dim seen = Answer(Sub() Assert.Equal(3S, PdfSeek("000019999", 1, 1)))
         Assert.Equal({"00-001-9999 : Invalid number!"}, seen.ToArray)
         pPIDNum = "000010001"

@@ -7,6 +7,8 @@ Public Class ToolsTests
 
     ''' <summary>The program's default form instances, which its forms open one another by.</summary>
     Private Shared ReadOnly Forms As PDF2plus.My.MyProject.MyForms = PDF2plus.My.MyProject.Forms
+    ''' <summary>The Element*.csv files beside the exe as shipped, put back after each test.</summary>
+    Private Shared ReadOnly Shipped As Dictionary(Of String, Byte()) = {"ElementName", "ElementTBL1", "ElementTBL2", "ElementTBL3"}.ToDictionary(Function(k) k, Function(k) File.ReadAllBytes(AppFixture.TestDir & k & ".csv"))
 
     Public Sub New()
         AppFixture.AddCard(1300, "000130001", "Titanium Oxide", "Ti O2", "T", "*", {3.52, 2.378, 1.892, 1.7}, {100, 20, 35, 20})
@@ -14,6 +16,9 @@ Public Class ToolsTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         AppFixture.RemoveCards(1300, 1399, "00013")
+        For Each kv In Shipped
+            File.WriteAllBytes(AppFixture.TestDir & kv.Key & ".csv", kv.Value)
+        Next
     End Sub
 
     ''' <summary>Calls a form's private event handler as the event would.</summary>
@@ -152,5 +157,23 @@ Public Class ToolsTests
         Raise(f, "pic2_MouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 2, 0))
         Assert.Equal({"H", "4"}, {Trim(f.lblAtom3.Text), f.lblCount3.Text})
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndLicenseeAndManualTheManual()
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               If Not Forms.frmAbout.Visible Then Exit Sub
+                               t.Stop()
+                               seen.AddRange({Forms.frmAbout.lblVersion.Text, Forms.frmAbout.lblAbout1.Text})
+                               Forms.frmAbout.cmdOK.PerformClick()
+                           End Sub
+        t.Start()
+        Forms.frmMain.mnuHelpAbout_Click(Nothing, EventArgs.Empty)
+        Assert.Equal({"Version " & GetType(frmAbout).Assembly.GetName.Version.ToString, File.ReadLines(AppFixture.TestDir & "License.txt").First}, seen.ToArray)
+        Forms.frmMain.mnuHelpManual_Click(Nothing, EventArgs.Empty)
+        Assert.Equal(File.ReadAllText(AppFixture.TestDir & "Manual.txt"), Forms.frmManual.txtManual.Text)
+        Forms.frmManual.Close()
     End Sub
 End Class
