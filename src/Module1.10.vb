@@ -52,8 +52,7 @@ Partial Module Module1
             g_SngXL = pMargin + 600
             g_SngYT = 800
 
-            ''Add the width of the reference datasource information to the total width
-            pRecCount = pMargin + pRecCount
+            pFont.Dispose()
             pFont = New Font("Times New Roman", 10)
             aSQL = " "
             Sub_DrawString(wGRP, aSQL, cCoord.X, cCoord.Y)
@@ -61,6 +60,7 @@ Partial Module Module1
             cCoord.Y = 0
             ''Draw the product identification information
 
+            pFont.Dispose()
             pFont = New Font("Times New Roman", 9)
             cCoord.X = pRecCount
             cCoord.Y = 60
@@ -98,8 +98,11 @@ Partial Module Module1
             ocmd.Parameters.AddWithValue("ProductID", pPIDNum)
             Dim xrec As Odbc.OdbcDataReader = ocmd.ExecuteReader()
 
-            ' If no row matches, pSTCode, pDBCode and pCSCode keep the values from the previous
-            ' call, so a stale "D" can still add " [Deleted]" below. Only the first row is read.
+            ' Reset so that a compound with no matching row is not marked deleted. Only the
+            ' first row is read.
+            pSTCode = ""
+            pDBCode = ""
+            pCSCode = ""
             If xrec.HasRows Then
                 xrec.Read()
                 pSTCode = Trim(IIf(IsDBNull(xrec("StatusCode")), "", xrec("StatusCode")))
@@ -133,11 +136,13 @@ Partial Module Module1
                 Case "S"
                     aSQL = "Quality ="
                     Sub_DrawString(wGRP, aSQL, cCoord.X, cCoord.Y)
+                    pFont.Dispose()
                     pFont = New Font("Times New Roman", 10)
                     cCoord.X = pRecCount + 2360
                     cCoord.Y = 90
                     aSQL = " *"
                     Sub_DrawString(wGRP, aSQL, cCoord.X, cCoord.Y)
+                    pFont.Dispose()
                     pFont = New Font("Times New Roman", 8)
                     cCoord.Y = 60
                 Case "I"  ''intermediate
@@ -320,10 +325,10 @@ Partial Module Module1
 
         If wFill = True Then
             wGRP.FillRectangle(pBrush, aRectangle(0).X, aRectangle(0).Y,
-                              aRectangle(1).X, aRectangle(1).Y)
+                              aRectangle(1).X - aRectangle(0).X, aRectangle(1).Y - aRectangle(0).Y)
         Else
             wGRP.DrawRectangle(TWPtECBPen, aRectangle(0).X, aRectangle(0).Y,
-                              aRectangle(1).X, aRectangle(1).Y)
+                              aRectangle(1).X - aRectangle(0).X, aRectangle(1).Y - aRectangle(0).Y)
         End If
         TWPtECBPen.Dispose()
 
@@ -346,7 +351,7 @@ Partial Module Module1
         aRectangle(1).Y = aRectangle(1).Y * pRatio + pMRGTop
 
         wGRP.DrawRectangle(TWPtECBPen, aRectangle(0).X, aRectangle(0).Y,
-                              aRectangle(1).X, aRectangle(1).Y)
+                              aRectangle(1).X - aRectangle(0).X, aRectangle(1).Y - aRectangle(0).Y)
         TWPtECBPen.Dispose()
     End Sub
 
@@ -417,8 +422,8 @@ Partial Module Module1
         TWPtECBCircleCenter.Y = TWPtECBCircleCenter.Y * pRatio + pMRGTop
         pCRadius = pCRadius * pRatio
 
-        wGRP.DrawEllipse(TWPtECBPen, TWPtECBCircleCenter.X,
-            TWPtECBCircleCenter.Y, pCRadius, pCRadius)
+        wGRP.DrawEllipse(TWPtECBPen, TWPtECBCircleCenter.X - pCRadius,
+            TWPtECBCircleCenter.Y - pCRadius, 2 * pCRadius, 2 * pCRadius)
         TWPtECBPen.Dispose()
     End Sub
 

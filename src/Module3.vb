@@ -636,9 +636,11 @@ ErrTrap:
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("ProductID", pPIDNum)
         rdr = cmd.ExecuteReader()
+        pSTCode = ""
+        pDBCode = ""
+        pCSCode = ""
         If rdr.HasRows Then
             rdr.Read()
-            ' When no Tbl_Cellpar row matches, these globals keep the previous card's values.
             pSTCode = Trim(IIf(IsDBNull(rdr("StatusCode")), "", rdr("StatusCode")))
             pDBCode = Trim(IIf(IsDBNull(rdr("DBCODE")), "", rdr("DBCODE")))
             pCSCode = Trim(IIf(IsDBNull(rdr("XTSLSYS")), "", rdr("XTSLSYS")))
@@ -849,6 +851,9 @@ ErrTrap:
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("ProductID", pPIDNum)
         rdr = cmd.ExecuteReader()
+        pSTCode = ""
+        pDBCode = ""
+        pCSCode = ""
         If rdr.HasRows Then
             rdr.Read()
             pSTCode = Trim(IIf(IsDBNull(rdr("StatusCode")), "", rdr("StatusCode")))
@@ -1168,6 +1173,9 @@ ErrTrap:
         cmd.Parameters.Clear()
         cmd.Parameters.AddWithValue("ProductID", pPIDNum)
         rdr = cmd.ExecuteReader()
+        pSTCode = ""
+        pDBCode = ""
+        pCSCode = ""
         If rdr.HasRows Then
             rdr.Read()
             pSTCode = Trim(IIf(IsDBNull(rdr("StatusCode")), "", rdr("StatusCode")))

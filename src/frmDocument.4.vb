@@ -453,6 +453,9 @@ Partial Friend Class frmDocument
         pCommand.CommandText = "SELECT * FROM Tbl_Cellpar WHERE ProductID = ?"
         pCommand.Parameters.AddWithValue("@ProductID", If(pPIDNum, ""))
         pReader = pCommand.ExecuteReader()
+        pSTCode = ""
+        pDBCode = ""
+        pCSCode = ""
         If pReader.HasRows Then
             pReader.Read()
             pSTCode = Trim(IIf(IsDBNull(pReader.Item("StatusCode")), "", pReader.Item("StatusCode")))

@@ -100,8 +100,9 @@ Friend Class frmOldDoc
         pCommand.Parameters.AddWithValue("@ProductID", pPIDNum)
         pReader = pCommand.ExecuteReader()
 
-        ' When no Cellpar row exists, pSTCode, pDBCode and pCSCode keep the values they had before
-        ' this call.
+        pSTCode = ""
+        pDBCode = ""
+        pCSCode = ""
         If pReader.HasRows Then
             pReader.Read()
             ' DBNull is mapped to "" before Trim, because converting DBNull to String throws.
