@@ -341,9 +341,10 @@ Partial Module Module1
         If Len(mname) Then
             vaty = mname
         Else
-            ' When pCSCode is "X" and no author reference is found, vaty is not reassigned here
-            ' and keeps its current value.
+            ' When pCSCode is "X" and no author reference is found, the author reference is left
+            ' empty.
             If pCSCode = "X" Then
+                vaty = ""
             Else
                 vaty = "Ibid."
             End If
@@ -505,6 +506,7 @@ Partial Module Module1
         Dim wtr As XmlTextWriter = New XmlTextWriter((Th_dir & pPIDNum & ".xml"), Nothing)
         wtr.Formatting = Formatting.Indented
         daline.Save(wtr) 'write XML file
+        wtr.Close()
 
         Dim Dcument As New XmlDocument()
         ' The file is opened with whatever program the shell associates with .xml.
