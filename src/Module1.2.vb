@@ -186,7 +186,7 @@ SSpaceBig:
                         Case "(", "-", "_"
                             sss = Mid(buf, off1, ix - off1)
                             sx = wGRP.MeasureString(sss, pFont)
-                            If sx.Width <= (wD / pTWPerPXX) Then
+                            If ix > off1 AndAlso sx.Width <= (wD / pTWPerPXX) Then
                                 pDP.X = cx
                                 pDP.Y = cy
                                 lx = 2 : ly = 0
@@ -199,6 +199,20 @@ SSpaceBig:
                     End Select
                 End If
             Next ix
+            ' No break gives a piece that fits, so the longest piece that fits is drawn, at
+            ' least one character, so that the text always moves on.
+            For ix = Len(buf) + 1 - off1 To 1 Step -1
+                sss = Mid(buf, off1, ix)
+                sx = wGRP.MeasureString(sss, pFont)
+                If ix = 1 OrElse sx.Width <= (wD / pTWPerPXX) Then Exit For
+            Next ix
+            pDP.X = cx
+            pDP.Y = cy
+            lx = 2 : ly = 0
+            CnvPicode(lx, ly, sss)
+            PrintPicode(wGRP, sss, wFontName, wFontSize, pDP.X, pDP.Y)
+            off1 = off1 + ix
+            cy = cy + 180
             GoTo SSpaceBig
         End If
         ReDim PIcd(0)
@@ -271,6 +285,17 @@ SSpaceBig:
                 GoTo EndOfLoop2
             End If
         Next
+        ' No space, comma or hyphen in the window, so the line is cut after 78 characters.
+        ss = Mid(wRef, sp, 78)
+        cms = InStr(ss, vbCrLf)
+        If cms <> 0 Then
+            as1 = Trim(Left(ss, cms - 1))
+            outstr = outstr & "|" & Trim(as1) & Space(78 - Len(Trim(as1))) & "|" & vbCrLf
+            sp = sp + cms + 1
+        Else
+            outstr = outstr & "|" & Trim(ss) & Space(78 - Len(Trim(ss))) & "|" & vbCrLf
+            sp = sp + 78
+        End If
 EndOfLoop2:
 
         ' The remainder is at most 78 characters, so it is written without searching for a
@@ -381,6 +406,7 @@ OffLoop:
         Dim sx As SizeF
         Dim ss, sss As String
         Dim pDP As Point
+        Dim symFont As Font = Nothing, nrmFont As Font = Nothing
 
         '(8.25ptMS明朝:new codeの"A"の幅) - (Spaceの幅) 以上の文字は下付きにない
         dx = Fnc_AdjustStringWidth(wGRP, "A", pFont)
@@ -407,7 +433,8 @@ OffLoop:
                             ' ix is 1-based and Sstart is 0-based, so ix - 1 matches the coded
                             ' character, which is then drawn in 8 pt Symbol.
                             If ix - 1 = PIcd(lx).Sstart Then
-                                pFont = New Font("Symbol", 8.0F, FontStyle.Regular)
+                                If symFont Is Nothing Then symFont = New Font("Symbol", 8.0F, FontStyle.Regular)
+                                pFont = symFont
                             End If
                         Next lx
                     End If
@@ -418,7 +445,8 @@ OffLoop:
                     ' md never returns to 1, so every later digit is a subscript, even after a
                     ' space.
                     md = 0
-                    pFont = New Font(wFontName, 8.25F, FontStyle.Regular)
+                    If nrmFont Is Nothing Then nrmFont = New Font(wFontName, 8.25F, FontStyle.Regular)
+                    pFont = nrmFont
             End Select
 
             ' The advance is measured after pFont is reset to the normal font, so a Symbol
@@ -435,6 +463,7 @@ OffLoop:
             End If
         Next
 
+        If symFont IsNot Nothing Then symFont.Dispose()
         ReDim PIcd(0)
         PIcdNo = -1
     End Sub
