@@ -254,6 +254,7 @@ Partial Module Module1
                         ' case the result is cleared and the loop ends.
                         If rbuf = "Ibid." Then
                             rbuf = ""
+                            wPRE.Close()
                             Exit Do
                         End If
 
@@ -308,6 +309,7 @@ Partial Module Module1
 
                     If rbuf = "Ibid." Then
                         rbuf = ""
+                        wPRE.Close()
                         Exit Do
                     End If
 
@@ -401,6 +403,9 @@ RefeMakEnd:
                 End If
             Next i
 
+            iBuf = tbuf
+            Sub_DrawString(wGRP, iBuf, pt.X, pt.Y)
+            Exit Do
 
 OUT:
         Loop
