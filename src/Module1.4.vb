@@ -49,6 +49,7 @@ Partial Module Module1
                 ' Marks the next digit as barred, so the digit after it is not lowered. In "-31",
                 ' 3 is barred and 1 stays on the line.
                 c5 = 1
+                c4 = 0
             Else
                 If ww >= "0" And ww <= "9" Then
                     ' c4 is set only by an unbarred baseline digit. It is cleared after a
