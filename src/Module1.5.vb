@@ -272,8 +272,8 @@ Partial Module Module1
                         zstr = zstr & tStr
                 End Select
             Loop
-            vOdbcReader.Close()
         End If
+        vOdbcReader.Close()
     End Sub
     Sub CardCrossRefDGV(ByRef wDat As String, ByRef wDGV As DataGridView)
         Dim vi, vRCnt As Short
