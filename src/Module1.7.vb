@@ -109,10 +109,10 @@ Partial Module Module1
                 ' Rows arrive in descending D, so once a spacing falls below cwvl / 2 every later
                 ' row would too. The function returns with the rows kept so far, and the rescaling
                 ' loop below is not reached.
-                If cwvl / 2 > pfK Then Exit Function
+                If cwvl / 2 > pfK Then tmpRS.Close() : Exit Function
                 Card2thCnv(pDth2, pfK, cwvl / 2)
             ElseIf Dsp2th = 2 Then
-                If cwvl / 2 > pfK Then Exit Function
+                If cwvl / 2 > pfK Then tmpRS.Close() : Exit Function
                 Card2thCnv(pDth2, pfK, cwvl / 2)
                 ' ii is half of the value Card2thCnv wrote into pDth2.
                 ii = CSng(pDth2) / 2
@@ -195,7 +195,7 @@ Partial Module Module1
             ' Numerically equal spacings come from adjacent rows because of the D DESC order. Such
             ' a repeat row keeps only its hkl and has blank spacing, second value and intensity,
             ' so it reads as an extra index line for the same reflection.
-            If Val(pDsp) = Val(pIts0) Then
+            If Val(Replace(pDsp, "[", "")) = Val(Replace(pIts0, "[", "")) Then
                 DInfo(CardPatternMake).dsp = ("")
                 DInfo(CardPatternMake).dth = ("")
                 DInfo(CardPatternMake).Its = ("")
@@ -437,10 +437,12 @@ ErrorHand:
             Case 1
                 ' The Symbol font renders "q" as θ, so the heading reads 2θ. The text font is
                 ' restored afterwards.
+                Dim pTxtFont As Font = pFont
                 pFont = New Font("Symbol", 8)
                 pCrdVL = "2q"
                 Sub_DrawString(wGRP, pCrdVL, pOrg.X, pOrg.Y)
-                pFont = New Font("Times New Roman", 8)
+                pFont.Dispose()
+                pFont = pTxtFont
             Case 2
                 pCrdVL = "SS"
                 Sub_DrawString(wGRP, pCrdVL, pOrg.X, pOrg.Y)
