@@ -412,7 +412,7 @@ Partial Module Module1
                 ID = Mid(wstr, I, 3)
                 pRow = pTBL.Rows.Find(ID)
                 If pRow Is Nothing Then
-                    wstrOut = ""
+                    wstrOut = wstrOut & pCodeWork
                 Else
                     Select Case wNum
                         Case (0)
