@@ -133,11 +133,11 @@ Module Module2
         On Error GoTo 0
 
         On Error GoTo ErrOpMdb
-        ' A pending UserPDF2New.mdb replaces nothing. It is renamed in the application folder only
+        ' A pending UserPDF2New.mdb replaces nothing. It is moved into pFilDirC as UserPDF2.mdb only
         ' when pFilDirC has no UserPDF2.mdb; otherwise it is discarded.
         If My.Computer.FileSystem.FileExists(pFilDirA & "UserPDF2New.mdb") Then
             If Not My.Computer.FileSystem.FileExists(pFilDirC & "UserPDF2.mdb") Then
-                My.Computer.FileSystem.RenameFile(pFilDirA & "UserPDF2New.mdb", "UserPDF2.mdb")
+                My.Computer.FileSystem.MoveFile(pFilDirA & "UserPDF2New.mdb", pFilDirC & "UserPDF2.mdb")
             Else
                 My.Computer.FileSystem.DeleteFile(pFilDirA & "UserPDF2New.mdb")
             End If
@@ -181,8 +181,8 @@ Module Module2
         Dim SQLConfigDataSource_exit2 As Integer = 0
         Dim SQLConfigDataSource_exit1 As Integer = SQLConfigDataSource(0, 1,
                                                                         DSN, attr)
-        ' A result of -1 counts as failure. In that case the UserPDF2 source is not attempted.
-        If SQLConfigDataSource_exit1 = -1 Then
+        ' A result of 0 counts as failure. In that case the UserPDF2 source is not attempted.
+        If SQLConfigDataSource_exit1 = 0 Then
 
             ret = "#UserDSN = NO"
         Else
@@ -194,7 +194,7 @@ Module Module2
                       "DBQ=" & pFilDirN & "UserPDF2.mdb" & Chr(0)
             SQLConfigDataSource_exit2 = SQLConfigDataSource(0, 1,
                                                             DSN, attr)
-            If SQLConfigDataSource_exit2 = -1 Then
+            If SQLConfigDataSource_exit2 = 0 Then
 
                 ret = "#UserDSN = NO"
             Else
@@ -238,14 +238,16 @@ Module Module2
             End While
             FileClose(FH)
             ' The new content is complete before the old file is removed. If ConfigPDF2.txt does
-            ' not exist, Kill raises an error that is reported as Config Error.
-            Kill(pFilDirA & "ConfigPDF2.txt")
+            ' not exist, there is nothing to remove.
+            If My.Computer.FileSystem.FileExists(pFilDirA & "ConfigPDF2.txt") Then
+                Kill(pFilDirA & "ConfigPDF2.txt")
+            End If
             Rename(pFilDirA & FileCng & ".txt", pFilDirA & "ConfigPDF2.txt")
         End If
         ' The ODBC failure is checked only after the config has been saved, so "#UserDSN = NO" is
         ' stored before startup aborts.
-        If SQLConfigDataSource_exit1 = -1 Or _
-            SQLConfigDataSource_exit2 = -1 Then
+        If SQLConfigDataSource_exit1 = 0 Or _
+            SQLConfigDataSource_exit2 = 0 Then
 
             Open = "ODBC registration failed."
             GoTo ErrOpMdb
@@ -309,6 +311,7 @@ Module Module2
         p_VERTSIZE = GetDeviceCaps(xdc, VERTSIZE)
         p_HORZRES = GetDeviceCaps(xdc, HORZRES)
         p_VERTRES = GetDeviceCaps(xdc, VERTRES)
+        ReleaseDC(0, xdc)
         cnvScaleMode(0, "mm", p_HORZSIZE, p_VERTSIZE, pScaleX, pScaleY)
         ' Screen pixels divided by the physical size converted by cnvScaleMode.
         p_cnvDPISX = p_HORZRES / pScaleX
