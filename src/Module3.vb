@@ -350,6 +350,7 @@ Module Module3
         lngStaB = InStr(lngStaA + 1, PdfNo, "-")   'PDFナンバーの3桁、4桁の区分け
 
         If lngStaA <> 0 Then
+            If lngStaB = 0 Then lngStaB = Len(PdfNo) + 1
             strPdfSA = Left$(PdfNo, lngStaA - 1)    '前の桁を抜出
             strPdfSB = Mid$(PdfNo, lngStaA + 1, (lngStaB - lngStaA) - 1)  'PDFナンバーの中の桁を抜出
             strPdfSC = Mid$(PdfNo, lngStaB + 1)  '後ろの桁を抜出
@@ -1571,6 +1572,7 @@ ErrTrap:
             pt.X = CInt(sngX - bytUnit * (Len(CStr(sngVal)) - 0.5))
             pt.Y = CInt(sngY)
             strDsp = CStr(sngVal)
+            pFont.Dispose()
             pFont = New Font("Microsoft Sans Serif", 8, FontStyle.Regular)
             Sub_DrawString(grp, strDsp, pt.X, pt.Y)
         Next
@@ -1707,9 +1709,11 @@ ErrTrap:
         sngBase = sngTop + wcSngY0 + sngH
         sngScX = sngW / (sngXMax - sngXMin)
         sngScY = sngH / (sngYMax - sngYMin)
+        pFont.Dispose()
         pFont = New Font("Microsoft Sans Serif", 9, FontStyle.Bold)
         pt.X = CInt(sngX0 + sngW - bytUnit * 9.5)
         pt.Y = CInt(sngBase + bytUnit * 3.3)
+        pFont.Dispose()
         pFont = New Font("Microsoft Sans Serif", 9, FontStyle.Regular)
         pt.X = 90
         pt.Y = CInt(sngTop + 45)
@@ -1774,7 +1778,7 @@ ErrTrap:
         Next
         If bytNo = gGraphCnt - 1 Then
             pPen.Color = Fnc_QBColor(0)
-            pt.X = CInt(sngX - Len(sngHalf) * 50)
+            pt.X = CInt(sngX - Len(CStr(sngHalf)) * 50)
             pt.Y = CInt(wcSngY1 + bytUnit * 0.5)
             strDsp = CStr(sngHalf)
             Sub_DrawString(grp, strDsp, pt.X, pt.Y)
@@ -1798,6 +1802,7 @@ ErrTrap:
         pPen.Color = Fnc_QBColor(0)
         Sub_DrawLine(grp, sngX0, sngBase, sngX0, sngTop + wcSngY0 - bytUnit)
         Sub_DrawLine(grp, sngX0, sngBase, sngX0 + sngW + bytUnit, sngBase)
+        pFont.Dispose()
         wPic.Refresh()
         Exit Sub
 
