@@ -35,6 +35,7 @@ Friend Class frmAbout
     ''' &amp;H20000 Or &amp;H3F = &amp;H2003F.
     ''' </summary>
     Private Const KEY_ALL_ACCESS As Integer = &H20000 Or &H3F
+    Private Const KEY_QUERY_VALUE As Integer = &H1
 
 
     ''' <summary>
@@ -89,11 +90,11 @@ Friend Class frmAbout
 
                 ' Error - File Can Not Be Found...
             Else
-                GoTo SysInfoErr
+                Err.Raise(53)
             End If
 
             ' Error - Registry Entry Can Not Be Found...
-        Else : GoTo SysInfoErr
+        Else : Err.Raise(53)
         End If
 
         ' A launch failure from Shell also lands in SysInfoErr through On Error.
@@ -120,7 +121,7 @@ SysInfoErr:
         '------------------------------------------------------------
         ' Open RegKey Under KeyRoot {HKEY_LOCAL_MACHINE...}
         '------------------------------------------------------------
-        rc = RegOpenKeyEx(KeyRoot, KeyName, 0, KEY_ALL_ACCESS, hKey) ' Open Registry Key
+        rc = RegOpenKeyEx(KeyRoot, KeyName, 0, KEY_QUERY_VALUE, hKey) ' Open Registry Key
 
         If rc <> ERROR_SUCCESS Then GoTo GetKeyError     ' Handle Error...
 
@@ -138,8 +139,8 @@ SysInfoErr:
 
         ' The buffer was prefilled with nulls, so a value shorter than 1024 bytes always leaves a
         ' null to cut at.
-        tmpVal = Microsoft.VisualBasic.Left(tmpVal, _
-                InStr(tmpVal, vbNullChar) - 1)           ' Win95 Adds Null Terminated String...
+        tmpVal = Microsoft.VisualBasic.Left(tmpVal, IIf(KeyValType = REG_DWORD, KeyValSize, _
+                InStr(tmpVal, vbNullChar) - 1))          ' Win95 Adds Null Terminated String...
 
         Select Case KeyValType                           ' Search Data Types...
 
@@ -151,9 +152,9 @@ SysInfoErr:
                 ' Reads the bytes last to first because a DWORD is stored low byte first.
                 For i = Len(tmpVal) To 1 Step -1         ' Convert Each Bit
                     KeyVal = KeyVal _
-                             + Hex(Asc(Microsoft.VisualBasic.Mid(tmpVal, i, 1)))    ' Build Value Char. By Char.
+                             + Microsoft.VisualBasic.Right("0" & Hex(Asc(Microsoft.VisualBasic.Mid(tmpVal, i, 1))), 2)    ' Build Value Char. By Char.
                 Next
-                KeyVal = Format$("&h" + KeyVal)          ' Convert Char. To Double Word
+                KeyVal = CStr(CLng("&h" + KeyVal))       ' Convert Char. To Double Word
 
         End Select
 
