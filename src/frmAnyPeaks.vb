@@ -32,6 +32,7 @@ Friend Class frmAnyPeaks
     Private myEnd As Integer
     Private myFileOpen As Boolean
     Private myCellChange As Boolean
+    Private myCanceled As Boolean
 
     Private myDgv(,) As Integer
     ''' <summary>
@@ -83,6 +84,7 @@ Friend Class frmAnyPeaks
         Dim wFlg(,) As Boolean
         Dim wIndex As Byte = dgvSearch.CurrentCell.RowIndex
 
+        If myFileOpen = True Then Exit Sub
         Try
             '--- 初期設定
             cmdUnknown.Text = "Compare Unknown                            (1000 > Candidates)"
@@ -100,7 +102,6 @@ Friend Class frmAnyPeaks
             ' 10000, or the indexing throws and the error text is shown.
             ReDim myNoCNT(450, 10000)
             '-----検索開始-----
-            If myFileOpen = True Then Exit Sub
             ' Key records are 8 bytes (two Integers) and data records are 4 bytes (two Int16),
             ' matching PDF2BKey and PDF2BDat. The guard above skips the search when the files are
             ' already open, because DoEvents in the loops lets other clicks run in the meantime.
@@ -208,6 +209,7 @@ Friend Class frmAnyPeaks
             dgvSearch.CurrentCell = dgvSearch(5, wIndex)
         Catch
             If pPBarFlg = 1 Then
+                myCanceled = True
                 MsgBox("Your search has been canceled.", MsgBoxStyle.Exclamation)
             Else
                 MsgBox(Err.Description, MsgBoxStyle.Critical)
@@ -269,7 +271,7 @@ Friend Class frmAnyPeaks
             '-----検索開始-----
             If myFileOpen = True Then Exit Sub
             FileOpen(1, myPath & "AnyPeaksKey.dat", OpenMode.Random, , , 8)
-            FileOpen(2, myPath & "AnyPeaksData.dat", OpenMode.Random, , , 3)
+            FileOpen(2, myPath & "AnyPeaksData.dat", OpenMode.Random, , , 4)
             myFileOpen = True
 
             Me.Cursor = Cursors.AppStarting
@@ -388,6 +390,7 @@ Friend Class frmAnyPeaks
         Next wIndex
 
         pPBarFlg = 0
+        myCanceled = False
         frmProgressBar.Close()
         dgvResult.DataSource = Nothing
 
@@ -395,7 +398,7 @@ Friend Class frmAnyPeaks
         For wIndex = 1 To dgvSearch.Rows.Count - 1
             dgvSearch.CurrentCell = dgvSearch(4, wIndex)
             Call sub_GetHitNumbers()
-            If pPBarFlg = 1 Then _
+            If myCanceled Then _
             Exit For
         Next wIndex
 
@@ -425,6 +428,7 @@ Friend Class frmAnyPeaks
 
 
         wRowInd = dgvSearch.CurrentCell.RowIndex
+        If myFileOpen = True Then myPDF = Nothing : Exit Sub
         Try
             ' Index 0 is filled by the first record, since wHitNo starts at -1.
             ReDim myPDF(0)
@@ -468,6 +472,7 @@ Friend Class frmAnyPeaks
             Next i
 
         Catch
+            myPDF = Nothing
             MsgBox(Err.Description, MsgBoxStyle.Critical)
         Finally
             FileClose(1)
@@ -1133,6 +1138,7 @@ ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
             dgvResult.DataSource = Nothing
             ' Lists the hits of the selected row alone, not the intersection.
             Call sub_GetHitNumbersCurrent()
+            If myPDF Is Nothing Then Exit Sub
             Call sub_OutputCurrentResult()
             dgvSearch.ClearSelection()
             dgvSearch(4, wCurRow).Selected = True
