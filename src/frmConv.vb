@@ -216,6 +216,11 @@ ERR_cmdConvOk_Click:
 		If txtConvIn.Text = "" Then
 			Exit Sub
 		End If
+		If Not IsNumeric(txtConvIn.Text) Then
+			txtConvIn.Text = ""
+			txtConvIn.Focus()
+			Exit Sub
+		End If
 		
 		Select Case wOptConv
 			Case 0
@@ -260,6 +265,11 @@ ERR_cmdConvOk_Click:
 		Dim test As Single
 		Dim result As String
 		If txtConvWL.Text = "" Then
+			Exit Sub
+		End If
+		If Not IsNumeric(txtConvWL.Text) Then
+			txtConvWL.Text = ""
+			txtConvWL.Focus()
 			Exit Sub
 		End If
 		
