@@ -122,6 +122,7 @@ command_Err:
 	Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
 		' Clipboard.SetImage raises an exception when picChart.Image is Nothing, which is the
 		' state after Command2 runs.
+		If picChart.Image Is Nothing Then Exit Sub
 		My.Computer.Clipboard.Clear()
 		My.Computer.Clipboard.SetImage(picChart.Image)
 	End Sub
