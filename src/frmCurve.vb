@@ -205,7 +205,20 @@ Friend Class frmCurve
         wFilNam = GetFilNamBM("", 1) 'Get FileName
 
         If wFilNam <> "" Then
-            picChart.Image.Save(wFilNam)
+            Select Case sfd1.FilterIndex
+                Case 1
+                    picChart.Image.Save(wFilNam, System.Drawing.Imaging.ImageFormat.Bmp)
+                Case 2
+                    picChart.Image.Save(wFilNam, System.Drawing.Imaging.ImageFormat.Wmf)
+                Case 3
+                    picChart.Image.Save(wFilNam, System.Drawing.Imaging.ImageFormat.Emf)
+                Case 4
+                    picChart.Image.Save(wFilNam, System.Drawing.Imaging.ImageFormat.Gif)
+                Case 5
+                    picChart.Image.Save(wFilNam, System.Drawing.Imaging.ImageFormat.Jpeg)
+                Case Else
+                    picChart.Image.Save(wFilNam)
+            End Select
         End If
     End Sub
 
@@ -294,6 +307,8 @@ Friend Class frmCurve
             picChart.Refresh()
             g.DrawRectangle(mypen, workRC)
         End With
+        mypen.Dispose()
+        g.Dispose()
     End Sub
 
     Private Sub picChart_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picChart.MouseUp
@@ -315,10 +330,10 @@ Friend Class frmCurve
         Dim mypen As Pen
 
         ' A pen in the background colour draws over the last box to erase it.
+        If w_BlnLn = False Then Exit Sub
+
         mypen = New Pen(picChart.BackColor, 1) 'Eraze Mode
         g = picChart.CreateGraphics()
-
-        If w_BlnLn = False Then Exit Sub
 
         w_BlnLn = False
 
@@ -333,6 +348,8 @@ Friend Class frmCurve
         workRC.Width = Math.Abs(workPt.X - mySTPoint.X)
         workRC.Height = Math.Abs(workPt.Y - mySTPoint.Y)
         g.DrawRectangle(mypen, workRC)
+        g.Dispose()
+        mypen.Dispose()
 
         ' Screen Y grows downward, so the value is measured up from the bottom edge. With Btm 0
         ' and Top 100, a point a quarter of the plot height below the top maps to 75.
@@ -699,6 +716,7 @@ subCDataC_Err:
             wGRP.Clear(picChart.BackColor)
         End If
 
+        Dim pTxtFont As Font = pFont
         pFont = New Font(fntNm, fntSz)
 
         'Change Ratio
@@ -893,6 +911,9 @@ subCDataC_Err:
             cmdBack.Enabled = False
         End If
 
+        brsh.Dispose()
+        pFont.Dispose()
+        pFont = pTxtFont
         Exit Sub
 
 subChartC_Err: 
@@ -912,7 +933,7 @@ subChartC_Err:
         sfd1.FileName = Filename
 
         sfd1.OverwritePrompt = True
-        sfd1.InitialDirectory = gSavePath
+        sfd1.InitialDirectory = IIf(System.IO.Directory.Exists(gSavePath), gSavePath, System.IO.Path.GetDirectoryName(gSavePath))
         If wkNo = 1 Then
             sfd1.Filter = "Bitmap File (*.BMP)|*.BMP|Meta File (*.WMF)|*.WMF|Extend Meta File (*.EMF)|*.EMF|GIF File (*.GIF)|*.GIF|JPEG File (*.JPG)|*.JPG|All Files (*.*)|*.*"
         Else

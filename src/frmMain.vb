@@ -950,7 +950,7 @@ pdc1_PrintPage_Error:
         End If
         sfd1.FileName = Filename
         sfd1.OverwritePrompt = True
-        sfd1.InitialDirectory = gSavePath
+        sfd1.InitialDirectory = IIf(System.IO.Directory.Exists(gSavePath), gSavePath, System.IO.Path.GetDirectoryName(gSavePath))
         ' Values 0 to 1 offer text only, and 2 to 5 add CSV. Any other value keeps the earlier
         ' filter.
         Select Case gFInfo(45).sel

@@ -1889,7 +1889,7 @@ Chart:
         Filename = ""   ' BLANK
         sfd1.FileName = Filename
 
-        sfd1.InitialDirectory = CStr(gSavePath)
+        sfd1.InitialDirectory = IIf(System.IO.Directory.Exists(gSavePath), gSavePath, System.IO.Path.GetDirectoryName(gSavePath))
         sfd1.Filter = "Text File (*.txt)|*.txt|All Files (*.*)|*.*"
         sfd1.FilterIndex = CShort(1)
         sfd1.OverwritePrompt = True
