@@ -40,7 +40,7 @@ Partial Friend Class frmDocument
         ' ===========================
         sfd1.FileName = Filename
         sfd1.OverwritePrompt = True
-        sfd1.InitialDirectory = gSavePath
+        sfd1.InitialDirectory = IIf(System.IO.Directory.Exists(gSavePath), gSavePath, System.IO.Path.GetDirectoryName(gSavePath))
 
         If wkNo = 1 Then
             sfd1.Filter = "Bitmap File (*.BMP)|*.BMP|" _
@@ -68,13 +68,13 @@ Partial Friend Class frmDocument
 
         ' Insert file name and path to the return value
         ' =============================================
-        sfd1.ShowDialog()
+        If sfd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Function
         GetFilNamBM = sfd1.FileName
 
         ' Save Path to Registry for next run of program
         ' =============================================
         If Trim(sfd1.FileName) <> "" Then
-            ' The full chosen file name, not just its folder, is stored. It is read back as
+            ' The full chosen file name is stored. Its folder is read back as
             ' InitialDirectory on the next call and on later runs.
             gSavePath = sfd1.FileName
             SaveSetting("PDF2plus", "Save Path", "SavePath", gSavePath)
