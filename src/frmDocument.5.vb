@@ -159,6 +159,7 @@ err_mnuCPCurrent_Click:
 
         gSPCnt = 0
         ReDim gSPrint(gSPCnt)
+        MsgBox(CStr(Err.Number) & ":" & Err.Description, MsgBoxStyle.Exclamation, "Card / Print")
 
         Exit Sub
 
