@@ -136,8 +136,10 @@ GoNext:
                     If bindJ > gGraphCnt Then Exit For
                     If bindP = gGraphPDF(bindJ) Then Exit For
                 Next bindJ
-                If bindJ > 5 Then
+                If bindJ > gGraphCnt And gGraphCnt < 5 Then
                     gGraphCnt = gGraphCnt + 1
+                    ReDim Preserve gGraphPDF(gGraphCnt)
+                    ReDim Preserve gGraphPer(gGraphCnt)
                     gGraphPDF(gGraphCnt) = bindP
                 End If
                 If gGraphCnt >= 5 Then GoTo GoNext2
@@ -244,6 +246,8 @@ GoNext2:
         picChart.Refresh()
 
         Grc.DrawRectangle(CursorPen, r)
+        CursorPen.Dispose()
+        Grc.Dispose()
 
     End Sub
     Private Sub picChart_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles picChart.MouseUp
@@ -265,14 +269,14 @@ GoNext2:
         Dim p As System.Drawing.Point
         Dim r As System.Drawing.Rectangle
 
-        newPen = New System.Drawing.Pen(picChart.BackColor, 1.0F)
-
-        Grc = picChart.CreateGraphics()
         ' Only a drag started with the left button is finished here. The flag is cleared first, so
         ' an error below does not leave a drag active.
         If w_BlnLn = False Then Exit Sub
         w_BlnLn = False
         On Error GoTo ErrHit
+        newPen = New System.Drawing.Pen(picChart.BackColor, 1.0F)
+
+        Grc = picChart.CreateGraphics()
         p.X = eventArgs.X
         p.Y = eventArgs.Y
 
@@ -292,6 +296,8 @@ GoNext2:
 
         ' Drawing in the background colour erases the last rubber-band outline.
         Grc.DrawRectangle(newPen, r)
+        newPen.Dispose()
+        Grc.Dispose()
 
 
         ' Screen Y grows downward while chart values grow upward, hence the inversion. Example:
