@@ -63,7 +63,9 @@ Friend Class frmMenu
                 ' do nothing
         End Select
         ' ---------close all other form if any
-        For wk_j = 0 To Application.OpenForms.Count - 2
+        For wk_j = Application.OpenForms.Count - 2 To 0 Step -1
+            If Application.OpenForms(wk_j).IsMdiContainer Then Continue For
+            wk_wText = Application.OpenForms(wk_j).Text
             If wk_wText.Length >= 11 Then
                 If wk_wText.Substring(0, 11) <> "PDF Number:" Then
                     Application.OpenForms(wk_j).Close()
