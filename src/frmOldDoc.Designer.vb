@@ -329,6 +329,7 @@ Partial Class frmOldDoc
         Me._mnuRecentFile_5.Name = "_mnuRecentFile_5"
         Me._mnuRecentFile_5.Size = New System.Drawing.Size(205, 22)
         Me._mnuRecentFile_5.Text = "RecentFile6"
+        Me._mnuRecentFile_5.Visible = False
         '
         'mnuEdit
         '
