@@ -139,12 +139,14 @@ Friend Class frmOldDoc
         Select Case pCardHead
             Case "S"
                 wPrintStr = "Quality ="
+                pFont.Dispose()
                 pFont = New System.Drawing.Font(pFontName, 12, System.Drawing.FontStyle.Bold)
                 pFontSize = 12
                 PP.X = 1100
                 PP.Y = 415
                 wPrintStr = "*"
                 Sub_DrawString(wGRP, wPrintStr, PP.X, PP.Y)
+                pFont.Dispose()
                 pFont = New System.Drawing.Font(pFontName, 10, System.Drawing.FontStyle.Bold)
                 pFontSize = 10
             Case "I"
@@ -168,6 +170,7 @@ Friend Class frmOldDoc
         End Select
 
         'Font設定
+        pFont.Dispose()
         pFont = New System.Drawing.Font(pFontName, 8.25, System.Drawing.FontStyle.Regular)
         ' All later text uses 8.25 pt regular, the same size as the reference labels and the
         ' comment box.
@@ -430,7 +433,9 @@ Friend Class frmOldDoc
     ''' </summary>
     Private Sub frmOldDoc_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
-        CardMakeMainOld(Me.CreateGraphics)
+        Using pPaintGrp As System.Drawing.Graphics = Me.CreateGraphics
+            CardMakeMainOld(pPaintGrp)
+        End Using
 
     End Sub
 End Class
