@@ -121,7 +121,7 @@ Partial Friend Class frmOptions
                                 New String(gQList(i).QTbl) & " WHERE " & Trim(New String(gQList(i).QSql))
                 End If
                 SqlRds = SqlCmd.ExecuteReader
-                If wkSum > 0 Then
+                If wkSum > 0 Or Trim(New String(gQList(i - 1).QBol)) = "AND" Then
                     Select Case Trim(New String(gQList(i - 1).QBol))
                         Case "AND"
                             wkNoHit = wkSum
