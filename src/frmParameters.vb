@@ -154,7 +154,7 @@ Friend Class frmParameters
     End Sub
 
     Private Sub cmdDiffOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDiffOk.Click
-        If Trim(txt1.Text) = "" OrElse CDbl(txt1.Text) <= 0 Then
+        If Trim(txt1.Text) = "" OrElse Not IsNumeric(txt1.Text) OrElse CDbl(txt1.Text) <= 0 Then
             txt1.Focus()
         Else
             ' Hide rather than Close, so FormClosed does not reopen the diffractogram while the
