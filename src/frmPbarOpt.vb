@@ -37,7 +37,7 @@ Friend Class frmPbarOpt
 		Else
 			
 			Me.Hide()
-            pbNoShow = CInt(txtPbar1.Text)
+            pbNoShow = CInt(Val(txtPbar1.Text))
 			cmdPbarOK.Visible = False
 			cmdPbarCancel.Visible = False
 			txtPbar0.Text = ""
