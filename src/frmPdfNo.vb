@@ -144,7 +144,7 @@ Friend Class frmPdfNo
         Dim KeyAscii As Short = Asc(e.KeyChar)
         myMaxLength = False
         If Chr(KeyAscii) Like "[0-9]" Then
-        ElseIf KeyAscii = 8 Or KeyAscii = 46 Then 'BackSpace,Del
+        ElseIf KeyAscii = 8 Then 'BackSpace
         Else
             KeyAscii = 0
         End If
@@ -177,7 +177,7 @@ Friend Class frmPdfNo
 
         ' These keys are ignored so that moving focus into an already full box does not make it
         ' jump onward again on key release.
-        If e.KeyCode.ToString = "ShiftKey" Or e.KeyCode.ToString = "Tab" Or e.KeyCode.ToString = "Return" Then
+        If e.KeyCode.ToString = "ShiftKey" Or e.KeyCode.ToString = "Tab" Or e.KeyCode.ToString = "Return" Or e.KeyCode.ToString = "Down" Then
             Exit Sub
         End If
 
@@ -232,7 +232,7 @@ Friend Class frmPdfNo
         myMaxLength = False
 
         If Chr(KeyAscii) Like "[0-9]" Then
-        ElseIf KeyAscii = 8 Or KeyAscii = 46 Then 'BackSpace,Del
+        ElseIf KeyAscii = 8 Then 'BackSpace
         Else
             KeyAscii = 0
         End If
@@ -267,7 +267,7 @@ Friend Class frmPdfNo
         '' From : "KeyUp"  ""類換 Control(上(TO))  次の"  "Focus"
         Dim Index As Short = Array.IndexOf(myTxtPdfNoT, sender)
 
-        If e.KeyCode.ToString = "Tab" Then
+        If e.KeyCode.ToString = "Tab" Or e.KeyCode.ToString = "Return" Or e.KeyCode.ToString = "Down" Then
             Exit Sub
         End If
 
