@@ -17,6 +17,7 @@ Friend Class frmPreferences
     ''' </summary>
     Dim wSubIdx() As Short
     Dim wSubCnt, wLstIdx As Short
+    Dim wHanErr As Boolean
     Dim myFraTab() As System.Windows.Forms.Panel
     Dim myOptSrchBool() As System.Windows.Forms.RadioButton
     Dim myChkSubFile() As System.Windows.Forms.CheckBox
@@ -621,6 +622,7 @@ Friend Class frmPreferences
         ' Runs only the double-clicked row: list row index maps to entry index + 1. It then
         ' applies the settings and opens the results window.
         Call subHanPbar(index + 1, index + 1)
+        If wHanErr Then Exit Sub
         Call sub_cmdOK()
     End Sub
     Private Sub lstSrch_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lstSrch.MouseDown
@@ -806,6 +808,7 @@ Friend Class frmPreferences
 
         ' The main timer is held off during the queries and switched back on in both exit paths.
         frmMain.MainTimer0.Enabled = False
+        wHanErr = False
         ' Uses its own connection to WinPDF2.mdb in the program folder rather than pCn, and closes
         ' it on both the normal and the error path.
         pCn2.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\WinPDF2.mdb"
@@ -946,6 +949,7 @@ NoDBase:
         Cursor.Current = Cursors.Default
         frmMain.MainTimer0.Enabled = True
         pCn2.Close()
+        wHanErr = True
         MsgBox(CStr(Err.Number) & ":" & Err.Description, MsgBoxStyle.Exclamation, Me.Text & "  Error")
         Exit Sub
 
@@ -1150,6 +1154,7 @@ NoDBase:
         Dim nCnt As Integer
         If pQno > 0 Then                                                'Search prepared
             Call subHanPbar(1, pQno)
+            If wHanErr Then Exit Sub
         Else
             ' With no queries every record from 1 to pMaxRecord is marked; slot 0 stays 0.
             pHanPfCt = pMaxRecord
