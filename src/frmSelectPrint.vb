@@ -147,6 +147,7 @@ Friend Class frmSelectPrint
         Exit Sub
 
 PrintOK_CancelClick:
+        MsgBox("Card printing failed: " & Err.Description, MsgBoxStyle.Exclamation, "Card  Error")
         gSPCnt = 0
         ReDim gSPrint(gSPCnt)
         Me.Close()
