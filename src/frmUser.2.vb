@@ -96,6 +96,8 @@ Partial Friend Class frmUser
             ' was read.
             If wUsNo = wcTpMax Then Exit Sub
           End If
+          X3 = ""
+          wPre = ""
         Else
           wWrd = wWrd & Mid$(wStr, X1, 1)
         End If
