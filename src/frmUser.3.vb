@@ -352,7 +352,7 @@ Partial Friend Class frmUser
     End Sub
     Private Sub UserSave()
         'Standard wUs(I).wUDsp Spacings File
-        On Error Resume Next
+        On Error GoTo UserSaveErr
         Dim fn As Integer, I As Short
         Dim wFilNam0, wFilNam As String
         ' Only the first 20 characters of the title are offered as the file name.
@@ -385,6 +385,10 @@ Partial Friend Class frmUser
                     PrintLine(fn, wUs(I).wUDsp & "  " & wUs(I).wUIts)
                 Next I
         End Select
+        FileClose(fn)
+        Exit Sub
+UserSaveErr:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         FileClose(fn)
     End Sub
 End Class
