@@ -74,9 +74,9 @@ Partial Friend Class frmUser
         gUlambda = wUlambda
         gUdsp2th = wUdsp2th
 
-        ' t0 and t1 track the lowest and highest kept intensity; t0 starts at 100, so it never
-        ' exceeds 100.
-        t0 = 100
+        ' t0 and t1 track the lowest and highest kept intensity; t0 starts at the largest
+        ' Short value, so the first kept intensity replaces it.
+        t0 = Short.MaxValue
         t1 = 0
         Vnumer = -1
         For s = 0 To wUsNo
@@ -180,8 +180,10 @@ Partial Friend Class frmUser
             gUDspMax = wUs(0).wUDsp
             gUDspMin = wUs(wUsNo).wUDsp
         End If
-        ' t0 is the raw minimum from before scaling.
-        gUItsMin = t0
+        ' The weakest kept line as a percent of the strongest, t1, and the background with it, as
+        ' UserSort sets them.
+        gUItsMin = t0 * 100 / t1
+        gUIBkGrd = gUItsMin
         gGraphCnt = 0 : ReDim gGraphPDF(gGraphCnt) : ReDim gGraphPer(gGraphCnt)
 
         'upauto clear
