@@ -415,38 +415,14 @@ Module mdlSearch1
 
                 wkNo = wkC
 
-                ' Selection sort over the compacted range. The inner loop runs to wkNo1 while
-                ' wTpNo shrinks with each entry dropped.
+                ' Selection sort over the compacted range.
                 For wkC2 = wkC + 1 To wkNo1
-                    ' For equal positions the slot at wkC becomes a sentinel (1000 for wFlg = 1,
-                    ' else 0) so it ends up outside the kept range, and wTpNo drops by one.
-                    If wTp(wkC).wTDsp = wTp(wkC2).wTDsp Then
-                        If wTp(wkC).wTIts < wTp(wkC2).wTIts Then
-                            wTp(wkC).wTDsp = wTp(wkC2).wTDsp
-                            wTp(wkC).wTIts = wTp(wkC2).wTIts
-                            wTp(wkC).wTDEr = wTp(wkC2).wTDEr
-                        End If
-                        If wFlg = 1 Then
-                            'For Descending Sort
-                            wTpNo = wTpNo - 1
-                            wTp(wkC).wTDsp = 1000
-                            wTp(wkC).wTIts = 0
-                            wTp(wkC).wTDEr = 0
-                        Else
-                            'For Ascending Sort
-                            wTpNo = wTpNo - 1
-                            wTp(wkC).wTDsp = 0
-                            wTp(wkC).wTIts = 0    'Fixed 2007.5.2
-                            wTp(wkC).wTDEr = 0    'Fixed 2007.5.2
-                        End If
+                    If wFlg = 1 Then
+                        'For Descending Sort
+                        If wTp(wkNo).wTDsp > wTp(wkC2).wTDsp Then wkNo = wkC2
                     Else
-                        If wFlg = 1 Then
-                            'For Descending Sort
-                            If wTp(wkNo).wTDsp > wTp(wkC2).wTDsp Then wkNo = wkC2
-                        Else
-                            'For Ascending Sort
-                            If wTp(wkNo).wTDsp < wTp(wkC2).wTDsp Then wkNo = wkC2
-                        End If
+                        'For Ascending Sort
+                        If wTp(wkNo).wTDsp < wTp(wkC2).wTDsp Then wkNo = wkC2
                     End If
                 Next wkC2
 
@@ -478,6 +454,18 @@ Module mdlSearch1
 
             Next wkC
 
+            ' Equal positions are now adjacent: one of them is kept, with the larger intensity.
+            wkNo1 = 0
+            For wkC = 1 To wTpNo
+                If wTp(wkC).wTDsp = wTp(wkNo1).wTDsp Then
+                    If wTp(wkNo1).wTIts < wTp(wkC).wTIts Then wTp(wkNo1) = wTp(wkC)
+                Else
+                    wkNo1 += 1
+                    wTp(wkNo1) = wTp(wkC)
+                End If
+            Next wkC
+            If wTpNo > 0 Then wTpNo = wkNo1
+
             ' An empty list ends here without a message box, because the message is blank.
             If wTpNo < 0 Then
                 wTpNo = -1
@@ -499,10 +487,9 @@ Module mdlSearch1
 
             '追加 2click 2007.6.18
             If wUdsp2th = 1 Then
-                ' In 2θ mode the end values are converted to d before widening, and gU2thMin/Max
-                ' are taken from them directly.
-                CarddspCnv(wkBuf, wTp(wTpMax).wTDsp, wUlambda)
-                wkSng = Val(IIf(Trim(wkBuf) = "", "0", Trim(wkBuf)))
+                ' In 2θ mode the stored values are already d, so the window and the 2θ limits
+                ' are derived from them as for d input.
+                wkSng = wTp(wTpMin).wTDsp
                 wkSng = 1000 / wkSng + gUDspErR
                 wkSng = Int((wkSng + 0.09) * 10) / 10
                 wkSng = Int(1000 / wkSng * 10000) / 10000
@@ -511,8 +498,7 @@ Module mdlSearch1
                     gUInpMin = gUDspMin
                 End If
 
-                CarddspCnv(wkBuf, wTp(wTpMin).wTDsp, wUlambda)
-                wkSng = Val(IIf(Trim(wkBuf) = "", "0", Trim(wkBuf)))
+                wkSng = wTp(wTpMax).wTDsp
                 wkSng = 1000 / wkSng - gUDspErL
                 wkSng = Int(wkSng * 10) / 10
                 wkSng = Int((1000 / wkSng + 0.00009) * 10000) / 10000
@@ -521,8 +507,10 @@ Module mdlSearch1
                     gUInpMax = gUDspMax
                 End If
 
-                gU2thMin = wTp(wTpMin).wTDsp
-                gU2thMax = wTp(wTpMax).wTDsp
+                Card2thCnv(wkBuf, wTp(wTpMax).wTDsp, wUlambda / 2)
+                gU2thMin = Val(IIf(Trim(wkBuf) = "", "0", Trim(wkBuf)))
+                Card2thCnv(wkBuf, wTp(wTpMin).wTDsp, wUlambda / 2)
+                gU2thMax = Val(IIf(Trim(wkBuf) = "", "0", Trim(wkBuf)))
             Else
                 ' Both ends of the window work in 1000/d units: widen by the tolerance, round to
                 ' 0.1 (up for the lower d end, down for the upper), then convert back to d with 4
@@ -795,6 +783,7 @@ Module mdlSearch1
                 End If
             Next
             wUK.UKCNT = wCount
+            If wIts <= 0 Then wIts = wPrintTimeJ
 
             pTB.DATA = Nothing
             pTB.SetNo = 0
@@ -1456,6 +1445,7 @@ Module mdlSearch1
                     wMaxPB1PY = wPic0.Height * pTWPerPXY    '表示可能なピクセルサイズ
                     wMaxPB1PX = wPic0.Width * pTWPerPXX     '表示可能なピクセルサイズ
             End Select
+            If Not pFont Is Nothing Then pFont.Dispose()
             pFont = New Drawing.Font("Microsoft Sans Serif", 9, FontStyle.Regular)
 
             pBrush.Color = Fnc_QBColor(0) '黒　初期化
@@ -1547,7 +1537,8 @@ Module mdlSearch1
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Chart / Display")
             End If
         Finally
-
+            If Not g1 Is Nothing Then g1.Dispose()
+            If Not g2 Is Nothing Then g2.Dispose()
         End Try
     End Sub
 
@@ -1603,11 +1594,11 @@ Module mdlSearch1
 
                             gCInfo(Patns).cno = c_no
 
-                            gCInfo(Patns).tth = wTp(wP).wTDsp
+                            gCInfo(Patns).dsp = wTp(wP).wTDsp
 
-                            CarddspCnv(wkBuf, gCInfo(Patns).tth, cwvl)
+                            Card2thCnv(wkBuf, gCInfo(Patns).dsp, cwvl / 2)
 
-                            gCInfo(Patns).dsp = Val(wkBuf)
+                            gCInfo(Patns).tth = Val(wkBuf)
                         Else
                             wDs = wTp(wP).wTDsp
                             ' No 2θ exists for d below half the wavelength. The loop stops at the
@@ -1875,6 +1866,8 @@ Module mdlSearch1
                         wSetNo = wSetNo + 150
                     ElseIf wSrl = 1 Then
                         wSetNo = wSetNo + 100
+                    ElseIf wSrl = 11 Then
+                        wSetNo = wSetNo + 250
                     Else
                         wSetNo = wSetNo
                     End If
