@@ -120,10 +120,10 @@ Public Class AnyPeaksTests
         Add("1.99000", "3.01000")
         Answer(Sub() F.cmdFinal.PerformClick())
         Assert.Equal(3, F.dgvResult.RowCount)
-        ' The unknown as UserLoad leaves it: card 1's lines, raw intensities, in d.
-        wTpFlag = 1 : wTpNo = 2 : wUlambda = 1.54056 : pItsCef = 0.5
+        ' The unknown as UserLoad leaves it: card 1's lines, raw intensities, in d, one line twice.
+        wTpFlag = 1 : wTpNo = 3 : wUlambda = 1.54056 : pItsCef = 0.5
         gUDspErL = 2 : gUDspErR = 2 : gUItsErL = 50 : gUItsErU = 150
-        wTp = {New wTemp With {.wTDsp = 1.5, .wTIts = 60}, New wTemp With {.wTDsp = 3.0, .wTIts = 200}, New wTemp With {.wTDsp = 2.0, .wTIts = 100}}
+        wTp = {New wTemp With {.wTDsp = 1.5, .wTIts = 60}, New wTemp With {.wTDsp = 3.0, .wTIts = 200}, New wTemp With {.wTDsp = 2.0, .wTIts = 100}, New wTemp With {.wTDsp = 2.0, .wTIts = 50}}
         ' What cmdUnknown_Click does after UserLoad, its tolerances above.
         Dim seen = Answer(Sub()
                               UserSort(0)
@@ -132,6 +132,8 @@ Public Class AnyPeaksTests
                               AnyPeaksScore()
                           End Sub)
         Assert.Empty(seen)
+        Assert.Equal({3.0F, 2.0F, 1.5F}, wTp.Select(Function(t) t.wTDsp).ToArray)
+        Assert.Equal({100S, 50S, 30S}, wTp.Select(Function(t) t.wTIts).ToArray)
         Dim score = F.dgvResult.Rows.Cast(Of DataGridViewRow).Select(Function(r) Val(r.Cells(1).Value)).ToArray
         Assert.Equal("000090001", CStr(F.dgvResult(0, 0).Value))
         Assert.Equal(score.OrderByDescending(Function(v) v).ToArray, score)

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Xml.Linq
+Imports System.Threading.Tasks
 
 <Collection("App")>
 Public Class CardOutputTests
@@ -46,6 +47,15 @@ Public Class CardOutputTests
         Assert.Equal("|CaSO4·2H2O", l(2).TrimEnd(" "c, "|"c))
         Assert.Equal("| 7.63000  |  100  |      0  2  0      ||", l(l.Length - 5).Substring(0, 41))
         Assert.All(l.Take(l.Length - 1), Sub(x) Assert.Equal(80, x.Length))
+        ' A reference with 78 characters free of space, comma and hyphen is cut at 78; a first
+        ' line flagged E keeps its bracketed spacing.
+        AppFixture.Sql(aCn, "INSERT INTO tbl_LitRef_Primary_Reference (ProductID, Author) VALUES (?, ?)", Mono, "www.example.org/" & New String("x"c, 80))
+        AppFixture.Sql(aCn, "UPDATE Tbl_Spacings SET DED = ? WHERE ProductID = ? AND D > 7", "E", Mono)
+        s = ""
+        Assert.True(Task.Run(Sub() CardItemImage(Mono, "", s, 0)).Wait(10000))
+        l = Split(s, vbCrLf)
+        Assert.StartsWith("|[7.63]    |  100  |", l(l.Length - 5))
+        Assert.All(l.Take(l.Length - 1), Sub(x) Assert.Equal(80, x.Length))
     End Sub
 
     <Fact>
@@ -68,6 +78,13 @@ Public Class CardOutputTests
             Loop While e.HasMorePages And pages < 5
         End Using
         Assert.Equal(2, pages)
+        ' A name or reference with a word wider than its column is cut, not wrapped forever.
+        Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
+            Dim cy1 As Single = 0, cy2 As Single = 0
+            Assert.True(Task.Run(Sub() CdRefPicode(g, "Times New Roman", 8, New String("x"c, 200), 0, cy1, 6300)).Wait(10000))
+            Assert.True(Task.Run(Sub() CardRefeSet(g, "Brown " & New String("x"c, 200), 0, cy2, 6120)).Wait(10000))
+            Assert.True(cy1 > 0)
+        End Using
     End Sub
 
     <Fact>

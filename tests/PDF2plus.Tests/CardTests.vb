@@ -69,6 +69,10 @@ Public Class CardTests
         Dim s1 As String = "", s2 As String = "", s3 As String = "", s4 As String = "", s5 As String = ""
         CardFmlaMak(s1, s2, s3, s4)
         Assert.Equal({"Zr O2", "Zirconium Oxide", "Baddeleyite", "Zirconia"}, {s1, s2, s3, s4})
+        ' A $ code with no STDCODES row stays as it stands, and the text before it too.
+        s5 = "ab$ZZc"
+        CnvPicode(1, 0, s5)
+        Assert.Equal("ab$ZZc", s5)
         CardRefeMak("  ", s1)
         Assert.Equal("Brown, A., J. Test Chem., 5, 6 (2001)", s1)
         CardSystem(s1)

@@ -73,6 +73,9 @@ Public Class CriteriaSearchTests
         Assert.Equal({"Total counts of hit results = 2. Continue to process?", "000060001", "000060004"}, RunAll())
         Assert.Equal(2, pbNoData)
         Assert.Equal("2", PDF2plus.My.MyProject.Forms.frmPbarOpt.txtPbar0.Text)
+        ' Once the element matches nothing, the AND leaves nothing.
+        AppFixture.Sql(pCn, "DELETE FROM PDFS06 WHERE CE = ?", "Zn")
+        Assert.Equal({"No hit result, Try again."}, RunAll())
     End Sub
 
     <Fact>

@@ -11,6 +11,9 @@ Public Class PdfNumberTests
         s = "00" & "000" & "0000"
         PdfNoMake(s)
         Assert.Equal("000010001", s)
+        s = "5-628"
+        PdfNoMake(s)
+        Assert.Equal("056280000", s)
     End Sub
 
     <Fact>

@@ -49,6 +49,9 @@ Public Class ToolsTests
         Assert.Equal("45.30486", conv("2"))
         Assert.Equal(0, Val(conv("0.7")))
         Assert.Equal({"Over Flow !"}, Answer(Sub() conv("10000")).ToArray)
+        f.txtConvIn.Text = "."
+        Raise(f, "txtConvIn_Leave", EventArgs.Empty)
+        Assert.Equal("", f.txtConvIn.Text)
         f.Close()
     End Sub
 
@@ -100,6 +103,10 @@ Public Class ToolsTests
         Dim path As String = GetSetting("PDF2plus", "Save Path", "SavePath")
         Try
             Diffractogram("000130001").cmdParam.PerformClick()
+            ' A lone decimal point is no width: OK keeps the parameters window.
+            Forms.frmParameters.txt1.Text = "."
+            Forms.frmParameters.cmdDiffOk.PerformClick()
+            Assert.True(Forms.frmParameters.Visible)
             Dim gauss = Curve(0, AppFixture.TestDir & "gauss.csv"), lorentz = Curve(1, AppFixture.TestDir & "lorentz.csv")
             Forms.frmParameters.Close()
             Forms.frmDiffractgram.Close()
