@@ -310,9 +310,9 @@ Partial Module Module1
                               wEX As Single, wEY As Single, wFill As Boolean)
         ' Draws input filled rectangle.
         Dim aRectangle(1) As Point
-        Dim TWPtECBPen As Pen
+        Dim wPen As Pen
 
-        TWPtECBPen = New Pen(pPen.Color, pPen.Width * pRatio)
+        wPen = New Pen(pPen.Color, pPen.Width * pRatio)
         aRectangle(0).X = wSX / pTWPerPXX
         aRectangle(0).Y = wSY / pTWPerPXY
         aRectangle(1).X = wEX / pTWPerPXX
@@ -327,19 +327,19 @@ Partial Module Module1
             wGRP.FillRectangle(pBrush, aRectangle(0).X, aRectangle(0).Y,
                               aRectangle(1).X - aRectangle(0).X, aRectangle(1).Y - aRectangle(0).Y)
         Else
-            wGRP.DrawRectangle(TWPtECBPen, aRectangle(0).X, aRectangle(0).Y,
+            wGRP.DrawRectangle(wPen, aRectangle(0).X, aRectangle(0).Y,
                               aRectangle(1).X - aRectangle(0).X, aRectangle(1).Y - aRectangle(0).Y)
         End If
-        TWPtECBPen.Dispose()
+        wPen.Dispose()
 
     End Sub
 
     Sub Sub_DrawRectangle(wGRP As Graphics, wSX As Single, wSY As Single, wEX As Single, wEY As Single)
         ' Draws non-filled rectangle.
         Dim aRectangle(1) As Point
-        Dim TWPtECBPen As Pen
+        Dim wPen As Pen
 
-        TWPtECBPen = New Pen(pPen.Color, pPen.Width * pRatio)
+        wPen = New Pen(pPen.Color, pPen.Width * pRatio)
         aRectangle(0).X = wSX / pTWPerPXX
         aRectangle(0).Y = wSY / pTWPerPXY
         aRectangle(1).X = wEX / pTWPerPXX
@@ -350,19 +350,19 @@ Partial Module Module1
         aRectangle(1).X = aRectangle(1).X * pRatio + pMRGLeft
         aRectangle(1).Y = aRectangle(1).Y * pRatio + pMRGTop
 
-        wGRP.DrawRectangle(TWPtECBPen, aRectangle(0).X, aRectangle(0).Y,
+        wGRP.DrawRectangle(wPen, aRectangle(0).X, aRectangle(0).Y,
                               aRectangle(1).X - aRectangle(0).X, aRectangle(1).Y - aRectangle(0).Y)
-        TWPtECBPen.Dispose()
+        wPen.Dispose()
     End Sub
 
     Sub Sub_DrawLine(wGRP As Graphics, wSX As Single, wSY As Single, wEX As Single, wEY As Single)
         ' Draws line from (x1,y1) to (x2,y2).
         Dim aLine(1) As Point
-        Dim TWPtECBPen As Pen
+        Dim wPen As Pen
 
         ' A pen scaled by pRatio is made for each call and disposed of at the end, so pPen itself
         ' is never changed.
-        TWPtECBPen = New Pen(pPen.Color, pPen.Width * pRatio)
+        wPen = New Pen(pPen.Color, pPen.Width * pRatio)
         ' Page units are divided into pixels and rounded into an Integer Point before scaling by
         ' pRatio, so the rounding error is multiplied. For example, 1000 / 15 = 66.67 is rounded
         ' to 67, and 67 × 2 = 134 instead of 133.3.
@@ -376,70 +376,70 @@ Partial Module Module1
         aLine(1).X = aLine(1).X * pRatio + pMRGLeft
         aLine(1).Y = aLine(1).Y * pRatio + pMRGTop
 
-        wGRP.DrawLine(TWPtECBPen, aLine(0).X, aLine(0).Y,
+        wGRP.DrawLine(wPen, aLine(0).X, aLine(0).Y,
                               aLine(1).X, aLine(1).Y)
-        TWPtECBPen.Dispose()
+        wPen.Dispose()
     End Sub
 
     Sub Sub_DrawString(wGRP As Graphics, wString As String, wX As Integer, wY As Integer)
         ' Draws String; (x,y) is the upper left corner of the string.
-        Dim TWPtECBFont As Font
-        Dim TWPtECBPoint As Point
+        Dim wFont As Font
+        Dim wPoint As Point
 
         ' The font size scales with pRatio in the same way the positions do.
-        TWPtECBFont = New Font(pFont.Name, pFont.Size * pRatio)
+        wFont = New Font(pFont.Name, pFont.Size * pRatio)
 
-        TWPtECBPoint.X = wX
-        TWPtECBPoint.Y = wY
-        TWPtECBPoint.X = TWPtECBPoint.X / pTWPerPXX
-        TWPtECBPoint.Y = TWPtECBPoint.Y / pTWPerPXY
-        TWPtECBPoint.X = TWPtECBPoint.X * pRatio + pMRGLeft
-        TWPtECBPoint.Y = TWPtECBPoint.Y * pRatio + pMRGTop
+        wPoint.X = wX
+        wPoint.Y = wY
+        wPoint.X = wPoint.X / pTWPerPXX
+        wPoint.Y = wPoint.Y / pTWPerPXY
+        wPoint.X = wPoint.X * pRatio + pMRGLeft
+        wPoint.Y = wPoint.Y * pRatio + pMRGTop
 
-        wGRP.DrawString(wString, TWPtECBFont, pBrush,
-                            TWPtECBPoint.X, TWPtECBPoint.Y)
-        TWPtECBFont.Dispose()
+        wGRP.DrawString(wString, wFont, pBrush,
+                            wPoint.X, wPoint.Y)
+        wFont.Dispose()
     End Sub
 
     Sub Sub_DrawCircle(wGRP As Graphics, wSX As Integer, wSY As Integer, wRadius As Integer)
         ' Draws circle with center at (wSX, wSY) with radius wRadius.
-        Dim TWPtECBCircleCenter As Point
-        Dim TWPtECBPen As Pen
+        Dim wCenter As Point
+        Dim wPen As Pen
         Dim pCRadius As Integer
 
-        TWPtECBPen = New Pen(pPen.Color, pPen.Width * pRatio)
-        TWPtECBCircleCenter.X = wSX
-        TWPtECBCircleCenter.Y = wSY
+        wPen = New Pen(pPen.Color, pPen.Width * pRatio)
+        wCenter.X = wSX
+        wCenter.Y = wSY
 
-        TWPtECBCircleCenter.X = TWPtECBCircleCenter.X / pTWPerPXX
-        TWPtECBCircleCenter.Y = TWPtECBCircleCenter.Y / pTWPerPXY
+        wCenter.X = wCenter.X / pTWPerPXX
+        wCenter.Y = wCenter.Y / pTWPerPXY
 
         ' The radius is converted with the horizontal factor only, and that one value is used for
         ' both the width and the height.
         pCRadius = wRadius / pTWPerPXX
 
-        TWPtECBCircleCenter.X = TWPtECBCircleCenter.X * pRatio + pMRGLeft
-        TWPtECBCircleCenter.Y = TWPtECBCircleCenter.Y * pRatio + pMRGTop
+        wCenter.X = wCenter.X * pRatio + pMRGLeft
+        wCenter.Y = wCenter.Y * pRatio + pMRGTop
         pCRadius = pCRadius * pRatio
 
-        wGRP.DrawEllipse(TWPtECBPen, TWPtECBCircleCenter.X - pCRadius,
-            TWPtECBCircleCenter.Y - pCRadius, 2 * pCRadius, 2 * pCRadius)
-        TWPtECBPen.Dispose()
+        wGRP.DrawEllipse(wPen, wCenter.X - pCRadius,
+            wCenter.Y - pCRadius, 2 * pCRadius, 2 * pCRadius)
+        wPen.Dispose()
     End Sub
 
     Sub Sub_DrawImage(wGRP As Graphics, wImage As Image, wX As Integer, wY As Integer)
         ' Draws picture at (x,y).
-        Dim TWPtECBPoint As Point
+        Dim wPoint As Point
 
-        TWPtECBPoint.X = wX
-        TWPtECBPoint.Y = wY
-        TWPtECBPoint.X = TWPtECBPoint.X / pTWPerPXX
-        TWPtECBPoint.Y = TWPtECBPoint.Y / pTWPerPXY
-        TWPtECBPoint.X = TWPtECBPoint.X * pRatio + pMRGLeft
-        TWPtECBPoint.Y = TWPtECBPoint.Y * pRatio + pMRGTop
+        wPoint.X = wX
+        wPoint.Y = wY
+        wPoint.X = wPoint.X / pTWPerPXX
+        wPoint.Y = wPoint.Y / pTWPerPXY
+        wPoint.X = wPoint.X * pRatio + pMRGLeft
+        wPoint.Y = wPoint.Y * pRatio + pMRGTop
 
         ' Only the position is scaled. The image size is left to Graphics.DrawImage.
-        wGRP.DrawImage(wImage, TWPtECBPoint.X, TWPtECBPoint.Y)
+        wGRP.DrawImage(wImage, wPoint.X, wPoint.Y)
     End Sub
 
 End Module
