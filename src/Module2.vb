@@ -179,7 +179,7 @@ Module Module2
                   "pwd=" & Chr(0) & _
                   "DBQ=" & pFilDirA & Sfile & Chr(0)
         Dim SQLConfigDataSource_exit2 As Integer = 0
-        Dim SQLConfigDataSource_exit1 As Integer = SQLConfigDataSource(0, 1,
+        Dim SQLConfigDataSource_exit1 As Integer = SQLConfigDataSource(0, ODBC_ADD_DSN,
                                                                         DSN, attr)
         ' A result of 0 counts as failure. In that case the UserPDF2 source is not attempted.
         If SQLConfigDataSource_exit1 = 0 Then
@@ -192,7 +192,7 @@ Module Module2
                       "Uid=" & Chr(0) & _
                       "pwd=" & Chr(0) & _
                       "DBQ=" & pFilDirN & "UserPDF2.mdb" & Chr(0)
-            SQLConfigDataSource_exit2 = SQLConfigDataSource(0, 1,
+            SQLConfigDataSource_exit2 = SQLConfigDataSource(0, ODBC_ADD_DSN,
                                                             DSN, attr)
             If SQLConfigDataSource_exit2 = 0 Then
 

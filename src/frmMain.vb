@@ -620,8 +620,7 @@ Main_LoadP_Error:
                 DB_Driver = DB_Driver & "Uid=" & vbNullChar
                 DB_Driver = DB_Driver & "pwd=" & vbNullChar
                 DB_Driver = DB_Driver & "DBQ=" & IIf(Microsoft.VisualBasic.Right(My.Application.Info.DirectoryPath, 1) = "\", My.Application.Info.DirectoryPath, My.Application.Info.DirectoryPath & "\") & "WinPDF2.mdb" & vbNullChar
-                ' Request 1 adds a data source.
-                lRtn = SQLConfigDataSource(0, 1, DSNName, DB_Driver)
+                lRtn = SQLConfigDataSource(0, ODBC_ADD_DSN, DSNName, DB_Driver)
                 ' -1 resumes at the statement after the failed Open. Any other result goes back to
                 ' Main_Load_Continue, which rebuilds pCn and opens it again with lRtnP already 1.
                 If lRtn = -1 Then
@@ -643,7 +642,7 @@ Main_LoadU_Error:
                 DB_Driver = DB_Driver & "Uid=" & vbNullChar
                 DB_Driver = DB_Driver & "pwd=" & vbNullChar
                 DB_Driver = DB_Driver & "DBQ=" & pFilDirN & "UserPDF2.mdb" & vbNullChar
-                lRtn = SQLConfigDataSource(0, 1, DSNName, DB_Driver)
+                lRtn = SQLConfigDataSource(0, ODBC_ADD_DSN, DSNName, DB_Driver)
                 ' Same rule for uCn: -1 resumes after the failed Open, and anything else rebuilds
                 ' and reopens from Main_LoadP_Continue with lRtnU already 1.
                 If lRtn = -1 Then
