@@ -128,7 +128,7 @@ L0:
 
     ''' <summary>
     ''' Adds one search per chosen subfile. wSubIdx is 1-based from 1 to wSubCnt, and slot 0 is
-    ''' never read. Each index maps to the code in unUse1, and that code is what the query filters
+    ''' never read. Each index maps to the code in wSFCode, and that code is what the query filters
     ''' on.
     ''' </summary>
     Private Sub cmdSubOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSubOK.Click
@@ -138,212 +138,212 @@ L0:
         Dim k As Short
         Dim pCommand As New OleDb.OleDbCommand
         Dim Prs As OleDb.OleDbDataReader
-        Dim unUse1 As String
+        Dim wSFCode As String
         Dim unUse2 As String
         Dim varQStr As String
 
         pCommand.Connection = pCn
 
-        unUse1 = ""
+        wSFCode = ""
         unUse2 = ""
         varQStr = ""
         ' With wSubCnt = 0 the loop does not run, and the selection is still cleared below.
         For i = 1 To wSubCnt
             Select Case wSubIdx(i)
                 Case 0
-                    unUse1 = "ALL"
+                    wSFCode = "ALL"
                     unUse2 = "ALL"
                 Case 1
-                    unUse1 = "ICD"
+                    wSFCode = "ICD"
                     unUse2 = "ICDD"
                 Case 2
-                    unUse1 = "FIZ"
+                    wSFCode = "FIZ"
                     unUse2 = "ICSD"
                 Case 3
-                    unUse1 = "NST"
+                    wSFCode = "NST"
                     unUse2 = "NIST"
                 Case 4
-                    unUse1 = "CRD"
+                    wSFCode = "CRD"
                     unUse2 = "Crystal Data"
                 Case 5
-                    unUse1 = "LPF"
+                    wSFCode = "LPF"
                     unUse2 = "MPDS"
                 Case 6 'subindex
-                    unUse1 = "I"
+                    wSFCode = "I"
                     unUse2 = "Inorganic"
                 Case 7 'subindex
-                    unUse1 = "O"
+                    wSFCode = "O"
                     unUse2 = "Organic"
                 Case 8 'subindex
-                    unUse1 = "D"
+                    wSFCode = "D"
                     unUse2 = "Deleted"
                 Case 9 'subindex
-                    unUse1 = "M"
+                    wSFCode = "M"
                     unUse2 = "Mineral"
                 Case 10 'subindex
-                    unUse1 = "A"
+                    wSFCode = "A"
                     unUse2 = "Metal/Alloy"
                 Case 11 'subindex
-                    unUse1 = "EXC"
+                    wSFCode = "EXC"
                     unUse2 = "Excipients and Related Materials"
                 Case 12 'subindex
-                    unUse1 = "BAT"
+                    wSFCode = "BAT"
                     unUse2 = "Battery subfile"
                 Case 13 'subindex
-                    unUse1 = "CSD"
+                    wSFCode = "CSD"
                     unUse2 = "CSD"
                 Case 14 'subindex
-                    unUse1 = "CEM"
+                    wSFCode = "CEM"
                     unUse2 = "Cement and Hydration Product"
                 Case 15 'subindex
-                    unUse1 = "CER"
+                    wSFCode = "CER"
                     unUse2 = "Ceramic(all)"
                 Case 16 'subindex
-                    unUse1 = "CHL"
+                    wSFCode = "CHL"
                     unUse2 = "Intercalate"
                 Case 17 'subindex
-                    unUse1 = "COR"
+                    wSFCode = "COR"
                     unUse2 = "Corrosion"
                 Case 18 'subindex
-                    unUse1 = "CP"
+                    wSFCode = "CP"
                     unUse2 = "Common Phase"
                 Case 19 'subindex
-                    unUse1 = "EDU"
+                    wSFCode = "EDU"
                     unUse2 = "Educational pattern"
                 Case 20 'subindex
-                    unUse1 = "EXP"
+                    wSFCode = "EXP"
                     unUse2 = "Explosive"
                 Case 21 'subindex
-                    unUse1 = "FOR"
+                    wSFCode = "FOR"
                     unUse2 = "Forensic"
                 Case 22 'subindex
-                    unUse1 = "ION"
+                    wSFCode = "ION"
                     unUse2 = "Ionic Conductor"
                 Case 23 'subindex
-                    unUse1 = "NBS"
+                    wSFCode = "NBS"
                     unUse2 = "NBS pattern"
                 Case 24 'subindex
-                    unUse1 = "PHR"
+                    wSFCode = "PHR"
                     unUse2 = "Pharmaceutical and Related Materials"
                 Case 25 'subindex
-                    unUse1 = "PIG"
+                    wSFCode = "PIG"
                     unUse2 = "Pigment/Dye"
                 Case 26 'subindex
-                    unUse1 = "POL"
+                    wSFCode = "POL"
                     unUse2 = "Polymer"
                 Case 27 'subindex
-                    unUse1 = "SCM"
+                    wSFCode = "SCM"
                     unUse2 = "Superconducting Material"
                 Case 28 'subindex
-                    unUse1 = "MMM"
+                    wSFCode = "MMM"
                     unUse2 = "Microporous and Mesoporous Materials"
                 Case 29 'subindex
-                    unUse1 = "GMR"
+                    wSFCode = "GMR"
                     unUse2 = "Giant Magneto Resistance"
                 Case 30 'subindex
-                    unUse1 = "MRK"
+                    wSFCode = "MRK"
                     unUse2 = "Compound Present in Merk index"
                 Case 31 'subindex
-                    unUse1 = "ALK"
+                    wSFCode = "ALK"
                     unUse2 = "Alkaloids"
                 Case 32 'subindex
-                    unUse1 = "APC"
+                    wSFCode = "APC"
                     unUse2 = "Amino Acids, Peptides & Complexes"
                 Case 33 'subindex
-                    unUse1 = "CAR"
+                    wSFCode = "CAR"
                     unUse2 = "Carbohydrate"
                 Case 34 'subindex
-                    unUse1 = "NUC"
+                    wSFCode = "NUC"
                     unUse2 = "Nucleosides & Nucleotides"
                 Case 35 'subindex
-                    unUse1 = "PCC"
+                    wSFCode = "PCC"
                     unUse2 = "Porphyrins"
                 Case 36 'subindex
-                    unUse1 = "STE"
+                    wSFCode = "STE"
                     unUse2 = "Steroids"
                 Case 37 'subindex
-                    unUse1 = "TER"
+                    wSFCode = "TER"
                     unUse2 = "Terpenes"
                 Case 38 'subindex
-                    unUse1 = "TEM"
+                    wSFCode = "TEM"
                     unUse2 = "Thermoelectric Material"
                 Case 39 'subindex
-                    unUse1 = "MOD"
+                    wSFCode = "MOD"
                     unUse2 = "Modulated Structure"
                 Case 40 'subindex
-                    unUse1 = "HSM"
+                    wSFCode = "HSM"
                     unUse2 = "Hydrogen Storage Materials"
                 Case 41 'subindex
-                    unUse1 = "RXA"
+                    wSFCode = "RXA"
                     unUse2 = "Material with Bioactivity"
                 Case 42 'subindex
-                    unUse1 = "BIO"
+                    wSFCode = "BIO"
                     unUse2 = "Bioceramic Material"
                 Case 43 'subindex
-                    unUse1 = "FER"
+                    wSFCode = "FER"
                     unUse2 = "Ferroelectric Material"
                 Case 44 'subindex
-                    unUse1 = "MIC"
+                    wSFCode = "MIC"
                     unUse2 = "Microwave Material"
                 Case 45 'subindex
-                    unUse1 = "PRV"
+                    wSFCode = "PRV"
                     unUse2 = "Perovskite"
                 Case 46 'subindex
-                    unUse1 = "SEM"
+                    wSFCode = "SEM"
                     unUse2 = "Semiconductor"
                 Case 47 'subindex
-                    unUse1 = "SCC"
+                    wSFCode = "SCC"
                     unUse2 = "Conventional Superconductor"
                 Case 48 'subindex
-                    unUse1 = "SCR"
+                    wSFCode = "SCR"
                     unUse2 = "Superconductor Related Material"
                 Case 49 'subindex
-                    unUse1 = "SCP"
+                    wSFCode = "SCP"
                     unUse2 = "Superconductor Reaction Material"
                 Case 50 'subindex
-                    unUse1 = "SCT"
+                    wSFCode = "SCT"
                     unUse2 = "High Tc Superconductor"
                 Case 51 'subindex
-                    unUse1 = "MIN"
+                    wSFCode = "MIN"
                     unUse2 = "Mineral(natural)"
                 Case 52 'subindex
-                    unUse1 = "GEM"
+                    wSFCode = "GEM"
                     unUse2 = "Gem(Mineral Related)"
                 Case 53 'subindex
-                    unUse1 = "NAT"
+                    wSFCode = "NAT"
                     unUse2 = "Natural(Mineral Related)"
                 Case 54 'subindex
-                    unUse1 = "SYN"
+                    wSFCode = "SYN"
                     unUse2 = "Synthetic(Mineral Related)"
                 Case 55 'subindex
-                    unUse1 = "CLA"
+                    wSFCode = "CLA"
                     unUse2 = "Clathrates"
                 Case 56 'subindex
-                    unUse1 = "MOF"
+                    wSFCode = "MOF"
                     unUse2 = "Metal-Organic Framework"
                 Case 57 'subindex
-                    unUse1 = "ZEO"
+                    wSFCode = "ZEO"
                     unUse2 = "Zeolite"
                 Case 58 'subindex
-                    unUse1 = "NAR"
+                    wSFCode = "NAR"
                     unUse2 = "Narcotic"
                 Case 59 'subindex
-                    unUse1 = "PSY"
+                    wSFCode = "PSY"
                     unUse2 = "Psychotropic"
                 Case 60 'subindex
-                    unUse1 = "DEP"
+                    wSFCode = "DEP"
                     unUse2 = "Depressant"
                 Case 61 'subindex
-                    unUse1 = "PES"
+                    wSFCode = "PES"
                     unUse2 = "Pesticide & Antimicrobial"
                 Case 62 'subindex
-                    unUse1 = "STM"
+                    wSFCode = "STM"
                     unUse2 = "Stimulant"
                 Case 63 'subindex
-                    unUse1 = "CLY"
+                    wSFCode = "CLY"
                     unUse2 = "Clay"
                 Case 64 'subindex
-                    unUse1 = "ORM"
+                    wSFCode = "ORM"
                     unUse2 = "Metal-Organic Phase"
 
             End Select
@@ -351,7 +351,7 @@ L0:
             If wSubIdx(i) = 0 Then
 
                 ' Index 0 ("ALL") runs no count query. It records pMaxRecord against PDFS01.
-                Call fnkQuerySet(pMaxRecord, "SF", unUse1, "", "PDFS01", "")
+                Call fnkQuerySet(pMaxRecord, "SF", wSFCode, "", "PDFS01", "")
 
             Else
                 ' The inner query yields one row per RN carrying this SF code, and the outer COUNT
@@ -361,14 +361,14 @@ L0:
                 varQStr = "SELECT COUNT (*) AS test FROM (SELECT COUNT (*) AS test FROM PDFS02 WHERE SF=? GROUP BY RN)"
                 pCommand.CommandText = varQStr
                 pCommand.Parameters.Clear()
-                pCommand.Parameters.AddWithValue("@SF", unUse1)
+                pCommand.Parameters.AddWithValue("@SF", wSFCode)
                 Prs = pCommand.ExecuteReader
 
                 ' fnkQuerySet is called only when a row was read, so no search is added without a
                 ' count.
                 If Prs.HasRows Then
                     Prs.Read()
-                    Call fnkQuerySet(Prs("test"), "SF", unUse1, "PDFS02.SF='" & unUse1 & "'", "PDFS02", "")
+                    Call fnkQuerySet(Prs("test"), "SF", wSFCode, "PDFS02.SF='" & wSFCode & "'", "PDFS02", "")
                 End If
                 ' Closed on every pass because the same command and connection are reused for the
                 ' next subfile.

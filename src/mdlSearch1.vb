@@ -578,7 +578,7 @@ Module mdlSearch1
         Dim wClsGetData As New clsGetData
 
         Dim wi2th As Integer
-        Dim wPrintDateJ(3) As Single
+        Dim wStrongDsp(3) As Single
 
         Dim wIts As Short
         Dim wkcntrs As Short
@@ -588,7 +588,7 @@ Module mdlSearch1
         Dim wPos As Short
         Dim i As Short
 
-        Dim wPrintTimeJ As Byte
+        Dim wMinIts As Byte
         Dim wIts1 As Double
         Dim wIts2 As Double
         Dim wItsSumDB As Integer
@@ -648,7 +648,7 @@ Module mdlSearch1
             wDerrU = gUItsErU
 
             wIts = gUIBkGrd    'バックグラウンドのイッテン数
-            If wIts <= 0 Then wIts = wPrintTimeJ
+            If wIts <= 0 Then wIts = wMinIts
 
             wIts1 = 1000 / gUInpMin '（2Th→Dsp)変更
             wIts2 = 1000 / gUInpMax  '（2Th→Dsp)変更
@@ -687,9 +687,9 @@ Module mdlSearch1
             pStrongD = ""
             ' Three passes pick the strongest line first, then the strongest line whose d differs
             ' from those already picked, and so on. Ties keep the first line found, and
-            ' wPrintDateJ(0) is unused.
+            ' wStrongDsp(0) is unused.
             For wkcntrs = 1 To 3
-                wPrintDateJ(wkcntrs) = 0
+                wStrongDsp(wkcntrs) = 0
                 wPatno = 0
                 For wPos = 1 To wPposs
                     wkBuf = ((wKey0.wAdr + wPos - 1) * 160)
@@ -701,23 +701,23 @@ Module mdlSearch1
 
                     For i = 0 To 24
                         If wPatno < wDetail0.wDat(i).wIts Then
-                            If wPrintDateJ(1) <> wDetail0.wDat(i).wDsp And wPrintDateJ(2) <> wDetail0.wDat(i).wDsp And wPrintDateJ(3) <> wDetail0.wDat(i).wDsp Then
+                            If wStrongDsp(1) <> wDetail0.wDat(i).wDsp And wStrongDsp(2) <> wDetail0.wDat(i).wDsp And wStrongDsp(3) <> wDetail0.wDat(i).wDsp Then
                                 wPatno = wDetail0.wDat(i).wIts
-                                wPrintDateJ(wkcntrs) = wDetail0.wDat(i).wDsp
+                                wStrongDsp(wkcntrs) = wDetail0.wDat(i).wDsp
                             End If
                         End If
                     Next
                 Next
 
                 '3st, 2nd, Strong Line追加
-                If wPrintDateJ(wkcntrs) < 10 Then
+                If wStrongDsp(wkcntrs) < 10 Then
                     ' Each entry is 4 characters ("#0.00" below 10, "#0.0" from 10 on) plus a
                     ' space, so three entries take 15 characters and the cut to 14 drops only the
                     ' trailing space. sub_DrawHfgRslt reads the d values back from positions 1, 6
                     ' and 11.
-                    pStrongD = pStrongD & Format(wPrintDateJ(wkcntrs), "#0.00")
+                    pStrongD = pStrongD & Format(wStrongDsp(wkcntrs), "#0.00")
                 Else
-                    pStrongD = pStrongD & Format(wPrintDateJ(wkcntrs), "#0.0")
+                    pStrongD = pStrongD & Format(wStrongDsp(wkcntrs), "#0.0")
                 End If
                 pStrongD = pStrongD & Space(1)
             Next
@@ -762,7 +762,7 @@ Module mdlSearch1
             wUK.UKHit = 0
             wUK.UKMis = 0
 
-            wPrintTimeJ = 100
+            wMinIts = 100
             wCount = 0
             For wPos = 1 To wTpNo + 1
                 If wTp(wPos - 1).wTDsp >= gUInpMin And wTp(wPos - 1).wTDsp <= gUInpMax Then
@@ -779,11 +779,11 @@ Module mdlSearch1
                     wUK.UKIts(wCount) = Val(CStr(wTp(wPos - 1).wTIts))
 
                     'MinItsの取得 fix 2010.4.6
-                    If wPrintTimeJ > wUK.UKIts(wCount) Then wPrintTimeJ = wUK.UKIts(wCount)
+                    If wMinIts > wUK.UKIts(wCount) Then wMinIts = wUK.UKIts(wCount)
                 End If
             Next
             wUK.UKCNT = wCount
-            If wIts <= 0 Then wIts = wPrintTimeJ
+            If wIts <= 0 Then wIts = wMinIts
 
             pTB.DATA = Nothing
             pTB.SetNo = 0
@@ -1065,7 +1065,7 @@ Module mdlSearch1
         Dim wStrorD(3) As Single
         Dim wPpatno As Integer
 
-        Dim wPrintDateJ As Short
+        Dim wRow As Short
         Dim wPJ As Integer
         Dim wY As Integer
 
@@ -1170,23 +1170,23 @@ Module mdlSearch1
                             '--------------------------------------------
                             '行数の表示（行ヘッダーセルへの表示
                             '__________________
-                            wPrintDateJ = wbuf2
+                            wRow = wbuf2
 
                             wPJ = wbuf2 + 1
                             wPListi = Trim(wPJ.ToString)
                             .Rows(wbuf2).HeaderCell.Value = wPListi.PadLeft(4)   '右寄せに変更
                             '----
 
-                            wDGV(3, wPrintDateJ).Value = Val(wDGV(3, wPrintDateJ).Value)
+                            wDGV(3, wRow).Value = Val(wDGV(3, wRow).Value)
 
                             wbuf3 = 8
                             ' Column 8 holds the strong-line text built by sub_Score, with
                             ' 4-character d values at positions 1, 6 and 11.
-                            wStrorD1 = Val(Mid(wDGV(wbuf3, wPrintDateJ).Value, 1, 4))
-                            wStrorD2 = Val(Mid(wDGV(wbuf3, wPrintDateJ).Value, 6, 4))
-                            wStrorD3 = Val(Mid(wDGV(wbuf3, wPrintDateJ).Value, 11, 4))
+                            wStrorD1 = Val(Mid(wDGV(wbuf3, wRow).Value, 1, 4))
+                            wStrorD2 = Val(Mid(wDGV(wbuf3, wRow).Value, 6, 4))
+                            wStrorD3 = Val(Mid(wDGV(wbuf3, wRow).Value, 11, 4))
 
-                            pPIDNum = Trim(wDGV(0, wPrintDateJ).Value)
+                            pPIDNum = Trim(wDGV(0, wRow).Value)
 
                             If Left(pPIDNum, 2) = "11" Then 'fix 2008.2.14
                                 ' The user-library ID is expanded to the same record number
@@ -1247,7 +1247,7 @@ Module mdlSearch1
 
                             wbuf3 = 9
                             ' The bitmap is copied because wObjPic0 is redrawn for the next row.
-                            wDGV(wbuf3, wPrintDateJ).Value = New Bitmap(wObjPic0.Image)
+                            wDGV(wbuf3, wRow).Value = New Bitmap(wObjPic0.Image)
 
                         Next wbuf
 
