@@ -23,7 +23,7 @@ Partial Module Module1
 
         g = e.Graphics
 
-        pBlkY = 16400
+        pBlkY = pcFooter
         pPen.Width = 1 * pWDPerDT
 
         '****************** Drawing Table lines *********************

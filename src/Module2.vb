@@ -172,7 +172,7 @@ Module Module2
         '
         Dim DSN, attr, ret As String
         DSN = "Microsoft Access Driver (*.mdb)"
-        ' Each attribute is key=value ending in a NUL character. Request 1 adds a data source, and
+        ' Each attribute is key=value ending in a NUL character. ODBC_ADD_DSN adds a data source, and
         ' window handle 0 suppresses any dialog.
         attr = "DSN=WinPDF2" & Chr(0) & _
                   "Uid=" & Chr(0) & _
@@ -232,7 +232,7 @@ Module Module2
             Dim lin5 As Short = 0
             ' Writes entries 0-6 in fixed order, so line order in ConfigPDF2.txt follows the
             ' txtConfig index.
-            While lin5 <= 6
+            While lin5 <= maxConfig
                 PrintLine(FH, txtConfig(lin5))
                 lin5 = lin5 + 1
             End While

@@ -30,7 +30,7 @@ Module Module3
     Public pProcessFLG As Boolean
 
     Public Const maxConfig As Byte = 6
-    Public txtConfig(6) As String
+    Public txtConfig(maxConfig) As String
 
     Public pFilDirC As String         'Current File Path
     Public pFilDirN As String         'New File Path
@@ -226,7 +226,7 @@ Module Module3
         Public gSPChk As Byte
     End Structure
 
-    Public p_RecentFile(5) As String
+    Public p_RecentFile(pcRFileMax) As String
     Public p_RecentFilCnt As Byte
     Public Const pcRFileMax As Short = 5
     Public pColMatFix, pColMatEve, pColMatGri As Integer
@@ -279,7 +279,7 @@ Module Module3
         ' or another instance of this program, added new files.
         GetRecentFiles()
         ' p_RecentFilCnt is the last filled index, not a count.
-        For i = 0 To 5
+        For i = 0 To pcRFileMax
             If i > p_RecentFilCnt Then
                 pClsMain1.mnuRecentFil.Items.Item(i).Header = ""
             Else
@@ -493,7 +493,7 @@ ErrTrap:
     ''' <summary>
     ''' 46 slots, 0..45.
     ''' </summary>
-    Public gFInfo(45) As FormatInfo
+    Public gFInfo(gcFormatInfoAll) As FormatInfo
 
     Public Structure FormatInfo
         <VBFixedString(20), MarshalAs(UnmanagedType.ByValArray, SizeConst:=20)> Public fld() As Char
@@ -574,7 +574,7 @@ ErrTrap:
         gFInfo(41).fld = "k"
         gFInfo(42).fld = "l"
         '
-        For fldno = 0 To 45
+        For fldno = 0 To gcFormatInfoAll
             ' A stored string shorter than 46 characters leaves the missing slots at 0, since Mid
             ' returns "" and Val("") is 0. Only one digit is read per slot, so values above 9
             ' cannot be stored.

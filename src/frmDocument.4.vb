@@ -879,9 +879,8 @@ Partial Friend Class frmDocument
         pName = "Search"
         hwnd = FindWindow(vbNullString, pName)          'Find Execute Window Object
         ShowWindow(hwnd, SW_SHOWMINIMIZED)
-        ' The last argument 3 is the Win32 show-maximized command. txtAtomWork(0) is the working
-        ' directory.
-        ShellExecute(0, "open", "Explorer.exe", wWker, txtAtomWork(0), 3)
+        ' txtAtomWork(0) is the working directory.
+        ShellExecute(0, "open", "Explorer.exe", wWker, txtAtomWork(0), SW_SHOWMAXIMIZED)
 
 
         ' FindWindow needs the exact full window title, so any change in the browser title stops

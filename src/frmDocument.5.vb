@@ -41,16 +41,15 @@ Partial Friend Class frmDocument
         wWork = Chr(34) & wWork & Chr(34)
         '       Web検索エンジン
         Dim ClassFound As Object = FindWindow(vbNullString, "Search")
-        ' ShowWindow 2 minimizes the window titled "Search", and 3 below maximizes the result
-        ' page.
-        ShowWindow(CInt(ClassFound), 2)
+        ' The window titled "Search" is minimized, and the result page below is maximized.
+        ShowWindow(CInt(ClassFound), SW_SHOWMINIMIZED)
 
         Dim Result As Integer
 
-        Result = ShellExecute(0, "open", "Explorer.exe", wWork, txtAtomWork(0), 3)
+        Result = ShellExecute(0, "open", "Explorer.exe", wWork, txtAtomWork(0), SW_SHOWMAXIMIZED)
 
         ClassFound = FindWindow(vbNullString, "List of substances | Search materials | Inorganic Material Database - Windows Internet Explorer")
-        ShowWindow(CInt(ClassFound), 3)
+        ShowWindow(CInt(ClassFound), SW_SHOWMAXIMIZED)
 
         pClsDocu1.mnuOptAWElements.IsChecked = False
         pAtomWork = 2

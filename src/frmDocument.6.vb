@@ -121,28 +121,28 @@ Partial Friend Class frmDocument
                         ReDim Preserve gGraphPer(gGraphCnt)
                         gGraphPDF(gGraphCnt) = bindP
                         ' At most 6 cards (indices 0..5) are overlaid.
-                        If gGraphCnt >= 5 Then GoTo GoNext
+                        If gGraphCnt >= gcDiffMax Then GoTo GoNext
                     End If
                 Next bindJ
             End If
-            If gGraphCnt >= 5 Then GoTo GoNext
+            If gGraphCnt >= gcDiffMax Then GoTo GoNext
         Next bindI
 GoNext:
         For bindI = Application.OpenForms.Count - 1 To 0 Step -1
             bindP = Mid(Application.OpenForms(bindI).Text, 13, 2) & Mid(Application.OpenForms(bindI).Text, 16, 3) & Mid(Application.OpenForms(bindI).Text, 20, 4)
             ' Only windows whose title starts with "PDF Number:" are treated as card windows.
             If VB.Left(Application.OpenForms(bindI).Text, 11) = "PDF Number:" Then
-                For bindJ = 0 To 5
+                For bindJ = 0 To gcDiffMax
                     If bindJ > gGraphCnt Then Exit For
                     If bindP = gGraphPDF(bindJ) Then Exit For
                 Next bindJ
-                If bindJ > gGraphCnt And gGraphCnt < 5 Then
+                If bindJ > gGraphCnt And gGraphCnt < gcDiffMax Then
                     gGraphCnt = gGraphCnt + 1
                     ReDim Preserve gGraphPDF(gGraphCnt)
                     ReDim Preserve gGraphPer(gGraphCnt)
                     gGraphPDF(gGraphCnt) = bindP
                 End If
-                If gGraphCnt >= 5 Then GoTo GoNext2
+                If gGraphCnt >= gcDiffMax Then GoTo GoNext2
             End If
         Next bindI
 GoNext2:

@@ -22,8 +22,7 @@ Friend Class frmMenu
         ' --------------------lmove set shape
         Me.SetBounds(((pTWPerPXX * Screen.PrimaryScreen.Bounds.Width) - (pTWPerPXX * Me.Width) - 100) / pTWPerPXX, (1000 / pTWPerPXY), 0, 0, Windows.Forms.BoundsSpecified.Location)
         'Find the window (return value is the window handle) and position it.
-        ' HWND_TOPMOST, SWP_NOMOVE Or SWP_NOSIZE
-        Dim wcRet As Int32 = SetWindowPos(Me.Handle.ToInt32, -1, 0, 0, 0, 0, 3)
+        Dim wcRet As Int32 = SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
         '----make an array of menu cmd
         ReDim p_CmdMenu(wcMenuMaxCmd)
         ' Slot 0 stays empty so each button's index equals its number; cmdMenu_Click reads that

@@ -68,7 +68,7 @@ Partial Friend Class frmOptions
     Dim ctlIndex As Short
     ' The bound is fixed, so p_fraTab must hold at least nine slots. A shorter array throws
     ' IndexOutOfRangeException, and any slots past index 8 are never disposed.
-    For ctlIndex = 0 To 8
+    For ctlIndex = 0 To pcFraTabMax
       ' The Nothing check lets slots that were never created pass without error.
       If Not p_fraTab(ctlIndex) Is Nothing Then p_fraTab(ctlIndex).Dispose()
     Next ctlIndex

@@ -49,7 +49,7 @@ Partial Friend Class frmOptions
         ' As an owned form, the dialog stays above frmMain and minimizes with it.
         Owner = frmMain
         '''---  ___/
-        ReDim p_fraTab(8)
+        ReDim p_fraTab(pcFraTabMax)
         ReDim myChkSubFile(5)
         ReDim myOptComment(2)
         ReDim myOptCrystal0(6) : ReDim myOptCrystal1(4)
@@ -378,7 +378,7 @@ Partial Friend Class frmOptions
     Private Sub tabSearch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tabSearch.Click
         Dim nX As Short
         '''
-        For nX = 3 To 11
+        For nX = 3 To wcMenuMaxTab
             If nX = tabSearch.SelectedIndex + 3 Then
                 If System.Drawing.ColorTranslator.ToOle(p_CmdMenu(nX).BackColor) <> &HCC99 Then
                     p_CmdMenu(nX).BackColor = System.Drawing.ColorTranslator.FromOle(&HCC99)

@@ -1934,7 +1934,7 @@ L0:
         wPoint.X = pMargin : wPoint.Y = 500
         For i = myStartRow To myStopRow
             If dgv1.Rows(i - 1).Selected = True Then
-                If wPoint.Y > 16400 Then
+                If wPoint.Y > pcFooter Then
                     e.HasMorePages = True
                     myStartRow = i
                     Exit Sub
