@@ -231,18 +231,10 @@ Partial Module Module1
             StartPt.X = lpt1 + 4320
             ' Val reads only the leading number, and "###0.####" drops trailing zeros. So "90.000"
             ' prints 90, "109.47122" prints 109.4712, "90.5(2)" prints 90.5 and a blank prints nothing.
-            If Trim(Filter) <> "" Then
-                Stmp2 = Format(Val(Filter), "###0.####")
-            Else
-                Stmp2 = ""
-            End If
+            Stmp2 = IIf(Trim(Filter) <> "", Format(Val(Filter), "###0.####"), "")
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             StartPt.X = lpt1 + 5640
-            If Trim(dsp) <> "" Then
-                Stmp2 = Format(Val(dsp), "###0.####")
-            Else
-                Stmp2 = ""
-            End If
+            Stmp2 = IIf(Trim(dsp) <> "", Format(Val(dsp), "###0.####"), "")
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             ' In the Symbol font "a", "b" and "g" print alpha, beta and gamma.
             pFont = New System.Drawing.Font("Symbol", 8)
@@ -401,18 +393,10 @@ Partial Module Module1
             Stmp2 = Rad
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             StartPt.X = lpt1 + 4320
-            If Trim(Filter) <> "" Then
-                Stmp2 = Format(Val(Filter), "###0.####")
-            Else
-                Stmp2 = ""
-            End If
+            Stmp2 = IIf(Trim(Filter) <> "", Format(Val(Filter), "###0.####"), "")
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             StartPt.X = lpt1 + 5640
-            If Trim(dsp) <> "" Then
-                Stmp2 = Format(Val(dsp), "###0.####")
-            Else
-                Stmp2 = ""
-            End If
+            Stmp2 = IIf(Trim(dsp) <> "", Format(Val(dsp), "###0.####"), "")
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             pFont = New System.Drawing.Font("Symbol", 8)
             StartPt.X = lpt1
@@ -488,18 +472,10 @@ Partial Module Module1
             Stmp2 = Rad
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             StartPt.X = lpt1 + 4320
-            If Trim(Filter) <> "" Then
-                Stmp2 = Format(Val(Filter), "###0.####")
-            Else
-                Stmp2 = ""
-            End If
+            Stmp2 = IIf(Trim(Filter) <> "", Format(Val(Filter), "###0.####"), "")
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             StartPt.X = lpt1 + 5640
-            If Trim(dsp) <> "" Then
-                Stmp2 = Format(Val(dsp), "###0.####")
-            Else
-                Stmp2 = ""
-            End If
+            Stmp2 = IIf(Trim(dsp) <> "", Format(Val(dsp), "###0.####"), "")
             Call Sub_DrawString(g, Stmp2, StartPt.X, StartPt.Y)
             StartPt.X = lpt1 + 3960
             StartPt.Y = lpt2 + 1080 + 360
