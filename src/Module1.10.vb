@@ -158,7 +158,7 @@ Partial Module Module1
                     aSQL = "Quality = C"
                     Sub_DrawString(wGRP, aSQL, cCoord.X, cCoord.Y)
                 Case "R"  ''randomly selected
-                    aSQL = "Quality = C"
+                    aSQL = "Quality = R"
                     Sub_DrawString(wGRP, aSQL, cCoord.X, cCoord.Y)
                 Case "H"
                     aSQL = "Quality = H"

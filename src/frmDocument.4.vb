@@ -33,10 +33,10 @@ Partial Friend Class frmDocument
         ' 520.65, stored as an integer height.
         picCard2.Height = sFSze.Height * Patns + sFSze.Height * 0.05
         If picCard2.Height > picCard1.Height Then
-            ' The range covers only the part of the list that does not fit. vscrollCard_Scroll
-            ' turns Value into a negative Top for picCard2. When the bar is hidden, Maximum keeps
-            ' its old value.
-            vscrollCard.Maximum = (picCard2.Height - picCard1.Height) - 1
+            ' The reachable range, Maximum less LargeChange plus 1, covers the part of the list that
+            ' does not fit. vscrollCard_Scroll turns Value into a negative Top for picCard2. When
+            ' the bar is hidden, Maximum keeps its old value.
+            vscrollCard.Maximum = (picCard2.Height - picCard1.Height) + vscrollCard.LargeChange - 1
             vscrollCard.Visible = True
         Else
             vscrollCard.Visible = False

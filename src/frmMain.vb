@@ -571,8 +571,8 @@ Main_LoadP_Continue:
         sSql = "SELECT * FROM USERPDF"
         myCmdU.CommandText = sSql
         fldU = myCmdU.ExecuteReader
-        ' A column named START marks the old USERPDF layout. Only then is the reader closed and
-        ' the table rebuilt.
+        ' A column named START marks the old USERPDF layout. Only then is the table rebuilt, with
+        ' the reader closed first; otherwise it is closed after the check.
         For i = 0 To fldU.FieldCount - 1
             If UCase(fldU.GetName(i)) = "START" Then
                 fldU.Close()
@@ -581,6 +581,7 @@ Main_LoadP_Continue:
                 Exit For
             End If
         Next i
+        fldU.Close()
         ' The designer leaves this timer disabled at 1 ms. From here it ticks every 60,000 ms, so
         ' the stored session end time is at most about a minute old.
         MainTimer0.Interval = 60000

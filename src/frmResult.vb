@@ -642,7 +642,7 @@ Label1:
             If wString.Substring(i, 1) <> Space(1) Then
                 wStrline(wAscNo) = wStrline(wAscNo) & wString.Substring(i, 1)
             Else
-                If wString.Substring(i, 2) = Space(2) Then
+                If Mid(wString, i + 1, 2) = Space(2) Then
                     wAscNo += 1
                 End If
             End If
@@ -1220,14 +1220,14 @@ Label1:
                 myStartRow = 1
                 myStopRow = dgv1.RowCount
             Else
-                ' Converts the selection into a 1-based span. SelectedRows may list rows in either
-                ' order, so the ends are swapped when reversed. A non-contiguous selection yields
-                ' its outer rows, and later loops check Selected per row.
+                ' Converts the selection into a 1-based span of its lowest and highest rows, in
+                ' whatever order SelectedRows lists them. A non-contiguous selection yields its
+                ' outer rows, and later loops check Selected per row.
                 For Each wRow In dgv1.SelectedRows
-                    If myStartRow = 0 Then
+                    If myStartRow = 0 Or wRow.Index + 1 < myStartRow Then
                         myStartRow = wRow.Index + 1
                     End If
-                    myStopRow = wRow.Index + 1
+                    If wRow.Index + 1 > myStopRow Then myStopRow = wRow.Index + 1
                 Next
 
                 wStartRow = myStartRow : wStopRow = myStopRow
@@ -1837,8 +1837,8 @@ Chart:
                     ' After the left button is released, a changed baseline means a resize
                     ' happened. Columns 4 and 5 then take column 6's width, images are redrawn,
                     ' the baseline is renewed and resizing is switched off again.
-                    If whfgRowH <> dgv1.Rows(0).Height Or whfgColP <> dgv1.GetColumnDisplayRectangle(8, False).X _
-                    Or whfgColB <> dgv1.Columns(8).Width Then
+                    If whfgRowH <> dgv1.Rows(0).Height Or whfgColP <> dgv1.GetColumnDisplayRectangle(5, False).X _
+                    Or whfgColB <> dgv1.Columns(5).Width Then
 
                         If whfgHC.Columns(4).Width <> whfgHC.Columns(6).Width Then
                             whfgHC.Columns(4).Width = whfgHC.Columns(6).Width

@@ -107,8 +107,8 @@ Public Class frmStat
         Dim wByte As Integer
         Dim wGRP As System.Drawing.Graphics
 
-        wMax = CInt(txtMax.Text)
-        wMin = CInt(txtMin.Text)
+        wMax = Val(txtMax.Text)
+        wMin = Val(txtMin.Text)
         wAllMax = myMax1
         wAllMin = 1
         wGRP = Fnc_AutoRedraw(pic1)
@@ -750,7 +750,7 @@ ByVal wEX As Integer, ByVal wEY As Integer, ByVal wBrush As System.Drawing.Solid
     '-----------------------------------------------------------------------
     Private Sub pic1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pic1.MouseMove
 
-        If myMouseMove2 = False Then Exit Sub
+        If myMouseMove2 = False Or Not pic1.ClientRectangle.Contains(e.Location) Then Exit Sub
 
         myFixedCol = e.X \ 5
         myFixedRow = e.Y \ 5
@@ -815,10 +815,10 @@ ByVal wEX As Integer, ByVal wEY As Integer, ByVal wBrush As System.Drawing.Solid
     Private Sub pic2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pic2.MouseMove
         ' This is computed before the guard. Bars are 5 pixels high, so the value runs 0..117 over
         ' the 590-pixel height.
-        Dim wFRow As Byte = e.Y \ 5
+        Dim wFRow As Integer = e.Y \ 5
 
         'マウス移動中は実施しない
-        If myMouseMove3 = False Then Exit Sub
+        If myMouseMove3 = False Or Not pic2.ClientRectangle.Contains(e.Location) Then Exit Sub
 
         Application.DoEvents()
         lblCount3.Text = myElementTBL3(myFixedRow, myFixedCol, wFRow)

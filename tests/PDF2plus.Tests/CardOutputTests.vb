@@ -78,6 +78,19 @@ Public Class CardOutputTests
             Loop While e.HasMorePages And pages < 5
         End Using
         Assert.Equal(2, pages)
+        ' A randomly selected card (quality R) is not labelled as a calculated one (C).
+        Dim shots As New List(Of String)
+        For Each q As String In {"C", "R"}
+            AppFixture.Sql(aCn, "UPDATE Tbl_CFORM_Search SET QualFinal = ? WHERE ProductID = ?", q, Mono)
+            pPageCNT = 1 : pCurrentRow = 0
+            Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp), m As New MemoryStream
+                e = New PrintPageEventArgs(g, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), Nothing)
+                Answer(Sub() CardPrint(e, "00-012-1200", 1.5406, ""))
+                bmp.Save(m, Imaging.ImageFormat.Png)
+                shots.Add(Convert.ToBase64String(m.ToArray))
+            End Using
+        Next
+        Assert.NotEqual(shots(0), shots(1))
         ' A name or reference with a word wider than its column is cut, not wrapped forever.
         Using bmp As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(bmp)
             Dim cy1 As Single = 0, cy2 As Single = 0

@@ -68,6 +68,17 @@ Public Class ResultListTests
         Assert.Equal({"2.821  1.994  3.258", "3.342  4.257  1.817", "3.146  2.224  1.816"}, Column(3))
         Dim bar As Bitmap = f.dgv1(4, 0).Value
         Assert.Contains(Enumerable.Range(0, bar.Width).Select(Function(x) bar.GetPixel(x, bar.Height - 2).ToArgb), Function(c) c = Color.Red.ToArgb)
+        ' A column widened by the user: when the button is up, the timer's tick sets the widths again.
+        f.dgv1.Columns(5).Width += 30
+        f.GetType().GetField("whfgDown", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, True)
+        f.GetType().GetField("whfgTime", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, Now.AddMinutes(1))
+        Run("tim1_Tick", f.tim1, EventArgs.Empty)
+        Assert.Equal(f.dgv1.Columns(6).Width, f.dgv1.Columns(5).Width)
+        ' Strong lines that end with a space.
+        f.Close()
+        AppFixture.Sql(pCn, "UPDATE PDF2LIST SET DSP = ? WHERE RN = ?", "2.821  1.994  3.258 ", 700)
+        Open()
+        Assert.IsType(Of Bitmap)(f.dgv1(4, 0).Value)
     End Sub
 
     <Fact>

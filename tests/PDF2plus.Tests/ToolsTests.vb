@@ -167,6 +167,12 @@ Public Class ToolsTests
         f.cmbCol.SelectedItem = "  Li" : f.cmbRow.SelectedItem = "  He"
         Raise(f, "cmbCol_SelectionChangeCommitted", EventArgs.Empty)
         Assert.Equal({"Li", "He", "7"}, {Trim(f.lblAtom1.Text), Trim(f.lblAtom2.Text), f.lblCount2.Text})
+        ' A blank lower limit draws from 0; a drag past the map's or the bar's top edge shows nothing new.
+        f.rdb1.Checked = True : f.txtMin.Text = ""
+        Raise(f, "txtMin_KeyDown", New KeyEventArgs(Keys.Enter))
+        Raise(f, "pic1_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, -8, 7, 0))
+        Raise(f, "pic2_MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 5, -8, 0))
+        Assert.Equal({"Li", "He", "7"}, {Trim(f.lblAtom1.Text), Trim(f.lblAtom2.Text), f.lblCount2.Text})
         f.Close()
     End Sub
 
